@@ -1,5 +1,5 @@
 Option Strict Off
-Module basMain
+Partial Module basMain
   Public pubworkingwindowheight As Integer
   Public pubworkingwindowwidth As Integer
   Public pubrecseterror As String

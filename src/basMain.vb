@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 Imports System.Xml.XPath
 Imports System.Xml.Serialization
 
-Module basMain
+Partial Module basMain
     Public BITS As Boolean
     Public Const ALLWORDS As String = ""
     'MULTIPART HEADER

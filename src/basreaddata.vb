@@ -1286,13 +1286,13 @@ Module basreaddata
 
                                 facid = .Rows(x)("fu_facility_id")
 
-                                theresults = theresults & Chr$(9) & "<TABLE Name=FACILITY>" & vbCrLf
+                                theresults = theresults & Chr(9) & "<TABLE Name=FACILITY>" & vbCrLf
                                 For y = 0 To .Columns.Count - 1
                                     ' Every column becomes one element named after the column,
                                     ' indented two tabs. NULL values come out empty.
-                                    theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(y).ColumnName & ">" & .Rows(x)(y) & "</" & .Columns(y).ColumnName & ">" & vbCrLf
+                                    theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(y).ColumnName & ">" & .Rows(x)(y) & "</" & .Columns(y).ColumnName & ">" & vbCrLf
                                 Next y
-                                theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                             End With
 
 
@@ -1310,11 +1310,11 @@ Module basreaddata
 
                                                 resid = .Rows(z)("fu_patient_id")
 
-                                                theresults = theresults & Chr$(9) & "<TABLE Name=PATIENT>" & vbCrLf
+                                                theresults = theresults & Chr(9) & "<TABLE Name=PATIENT>" & vbCrLf
                                                 For t = 0 To .Columns.Count - 1
-                                                    theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(t).ColumnName & ">" & .Rows(z)(t) & "</" & .Columns(t).ColumnName & ">" & vbCrLf
+                                                    theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(t).ColumnName & ">" & .Rows(z)(t) & "</" & .Columns(t).ColumnName & ">" & vbCrLf
                                                 Next t
-                                                theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                                theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                                             End With
 
                                             'stays associated with patients and facilities
@@ -1328,11 +1328,11 @@ Module basreaddata
                                                     If .Tables("BASE").Rows.Count > 0 Then
                                                         For cnt1 = 0 To .Tables("BASE").Rows.Count - 1
                                                             With .Tables("BASE")
-                                                                theresults = theresults & Chr$(9) & "<TABLE Name=STAY>" & vbCrLf
+                                                                theresults = theresults & Chr(9) & "<TABLE Name=STAY>" & vbCrLf
                                                                 For cnt2 = 0 To .Columns.Count - 1
-                                                                    theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(cnt2).ColumnName & ">" & .Rows(cnt1)(cnt2) & "</" & .Columns(cnt2).ColumnName & ">" & vbCrLf
+                                                                    theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(cnt2).ColumnName & ">" & .Rows(cnt1)(cnt2) & "</" & .Columns(cnt2).ColumnName & ">" & vbCrLf
                                                                 Next cnt2
-                                                                theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                                                theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                                                             End With
                                                         Next cnt1
                                                     End If
@@ -1356,11 +1356,11 @@ Module basreaddata
                                                                     ' assessment_count counts the ASSESSMENT blocks
                                                                     ' written, not the ids passed in.
                                                                     assessment_count = assessment_count + 1
-                                                                    theresults = theresults & Chr$(9) & "<TABLE Name=ASSESSMENT>" & vbCrLf
+                                                                    theresults = theresults & Chr(9) & "<TABLE Name=ASSESSMENT>" & vbCrLf
                                                                     For cnt2 = 0 To .Columns.Count - 1
-                                                                        theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(cnt2).ColumnName & ">" & .Rows(cnt1)(cnt2) & "</" & .Columns(cnt2).ColumnName & ">" & vbCrLf
+                                                                        theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(cnt2).ColumnName & ">" & .Rows(cnt1)(cnt2) & "</" & .Columns(cnt2).ColumnName & ">" & vbCrLf
                                                                     Next cnt2
-                                                                    theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                                                    theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                                                                 End With
 
                                                                 'linkage stuff!
@@ -1374,11 +1374,11 @@ Module basreaddata
                                                                         If .Tables("BASE").Rows.Count > 0 Then
                                                                             For cnt3 = 0 To .Tables("BASE").Rows.Count - 1
                                                                                 With .Tables("BASE")
-                                                                                    theresults = theresults & Chr$(9) & "<TABLE Name=STAY_ASMT_XREF>" & vbCrLf
+                                                                                    theresults = theresults & Chr(9) & "<TABLE Name=STAY_ASMT_XREF>" & vbCrLf
                                                                                     For cnt4 = 0 To .Columns.Count - 1
-                                                                                        theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(cnt4).ColumnName & ">" & .Rows(cnt3)(cnt4) & "</" & .Columns(cnt4).ColumnName & ">" & vbCrLf
+                                                                                        theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(cnt4).ColumnName & ">" & .Rows(cnt3)(cnt4) & "</" & .Columns(cnt4).ColumnName & ">" & vbCrLf
                                                                                     Next cnt4
-                                                                                    theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                                                                    theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                                                                                 End With
                                                                             Next cnt3
                                                                         End If
@@ -1398,12 +1398,12 @@ Module basreaddata
                                                                         If .Tables("BASE").Rows.Count > 0 Then
                                                                             For cnt3 = 0 To .Tables("BASE").Rows.Count - 1
                                                                                 With .Tables("BASE")
-                                                                                    theresults = theresults & Chr$(9) & "<TABLE Name=EXPORT>" & vbCrLf
+                                                                                    theresults = theresults & Chr(9) & "<TABLE Name=EXPORT>" & vbCrLf
                                                                                     For cnt4 = 0 To .Columns.Count - 1
-                                                                                        theresults = theresults & StrDup(2, Chr$(9)) & "<" & .Columns(cnt4).ColumnName & ">" & .Rows(cnt3)(cnt4) & "</" & .Columns(cnt4).ColumnName & ">" & vbCrLf
+                                                                                        theresults = theresults & StrDup(2, Chr(9)) & "<" & .Columns(cnt4).ColumnName & ">" & .Rows(cnt3)(cnt4) & "</" & .Columns(cnt4).ColumnName & ">" & vbCrLf
 
                                                                                     Next cnt4
-                                                                                    theresults = theresults & Chr$(9) & "</TABLE>" & vbCrLf
+                                                                                    theresults = theresults & Chr(9) & "</TABLE>" & vbCrLf
                                                                                 End With
                                                                             Next cnt3
                                                                         End If

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports ICSharpCode.SharpZipLib.Zip
-Imports ICSharpCode.SharpZipLib.Checksums
+Imports ICSharpCode.SharpZipLib.Checksum
 Module basZip
   ''' <summary>
   ''' Archives only the files directly in SourceDir, not subfolders, into a new ZipFileName. Each

@@ -122,6 +122,24 @@ Public Class frmmain
 
     Public Sub ReviewSelectedAssessment()
         ' Issue "Review an assessment".
+        Dim index As Integer
+        Dim assessment_id As String
+        If lvwassessments.SelectedIndices.Count = 0 Then
+            FuMsg("An assessment must be selected to review.")
+            Exit Sub
+        End If
+        index = lvwassessments.SelectedIndices(0)
+        assessment_id = listassessid.Items(index) & ""
+        Dim frm As New frmreview
+        frm.pubassessment_id = assessment_id
+        frm.pubtype = lvwassessments.Items(index).SubItems(1).Text
+        frm.pubtitle = lvwassessments.Items(index).SubItems(2).Text & " " & lvwassessments.Items(index).SubItems(3).Text & " " & lvwassessments.Items(index).SubItems(4).Text
+        frm.pubard = lvwassessments.Items(index).SubItems(4).Text
+        If frm.OpenReview() Then
+            frm.ShowDialog()
+        End If
+        frm.Dispose()
+        LoadAssessmentsData(lvwassessments, True, listassessid, assessment_id, listresidents)
     End Sub
 
     ' ---- Reports ----

@@ -305,7 +305,7 @@ Public Class frmreview
                       review_value, reason, notes, False, v.fieldname, v.location, v.length, reason_collection, v.lookup, _
                       p1b_detail_arr, p1b_group_detail_arr, p1b_values, mvars, calculator_option, _
                       v.number_maximum, v.number_minimum, v.number_maximum_text, v.number_minimum_text, v.date_partial, v.read_only Or v.disabled) Then
-            ApplyItemReview(z, review_value, reason, notes)
+            ApplyItemReview(row, review_value, reason, notes)
             If row < lvw_items.Items.Count Then
                 lvw_items.Items(row).Selected = True
                 lvw_items.Items(row).Focused = True
@@ -327,10 +327,12 @@ Public Class frmreview
     End Function
 
     ''' <summary>
-    ''' Writes one item's review back, fires its skip rules and refreshes list and scores.
+    ''' Writes the review of the item on this row back, fires its skip rules and refreshes list
+    ''' and scores.
     ''' </summary>
-    Friend Sub ApplyItemReview(ByVal z As Integer, ByVal review_value As String, ByVal reason As String, ByVal notes As String)
+    Friend Sub ApplyItemReview(ByVal row As Integer, ByVal review_value As String, ByVal reason As String, ByVal notes As String)
         Dim location As String
+        Dim z As Integer = ItemPosition(CInt(lst_itemids.Items(row)))
         mvars(z).ajudval = review_value
         mvars(z).reason = reason
         mvars(z).notes = notes

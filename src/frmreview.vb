@@ -250,7 +250,7 @@ Public Class frmreview
         lvw_scores.Height = 8 * (lvw_scores.Font.Height + 4)
 
         Me.Text = "Review Window - " & pubtype & " " & pubtitle
-        If Me.Width < Screen.PrimaryScreen.WorkingArea.Width - 40 Then Me.Width = Math.Min(1000, Screen.PrimaryScreen.WorkingArea.Width - 40)
+        If Me.Width < Screen.PrimaryScreen.WorkingArea.Width - 40 Then Me.Width = Math.Min(1200, Screen.PrimaryScreen.WorkingArea.Width - 40)
         If Me.Height < Screen.PrimaryScreen.WorkingArea.Height - 40 Then Me.Height = Math.Min(760, Screen.PrimaryScreen.WorkingArea.Height - 40)
         lvw_items.AccessibleName = "Review items"
         cbo_filter.AccessibleName = lbl_filter.Text

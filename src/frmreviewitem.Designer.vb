@@ -65,6 +65,7 @@ Partial Class frmreviewitem
         Me.txt_original.Size = New System.Drawing.Size(440, 20)
         Me.txt_original.ReadOnly = True
         Me.txt_original.TabIndex = 1
+        Me.txt_original.TabStop = False
         Me.txt_original.Name = "txt_original"
         '
         'lbl_review

@@ -101,7 +101,9 @@ Public Class frmmain
     End Sub
 
     Public Sub OpenFilters()
-        ' Issue "Filters".
+        Dim frm As New frmfilterlist
+        frm.ShowDialog()
+        frm = Nothing
     End Sub
 
     ' ---- Exchange ----

@@ -107,11 +107,49 @@ Public Class frmmain
     ' ---- Exchange ----
 
     Private Sub mnugetfrom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnugetfrom.Click
-        ' Issue "Exchange".
+        Dim thefile As String
+        Dim first_hic As String = ""
+        Dim first_lastname As String = ""
+        Dim i As Integer
+        thefile = PickFile("Exchange Get From", pubImportPath, True)
+        If thefile = "" Then Exit Sub
+        import_exchange_file(thefile, first_hic, first_lastname)
+        ' Rows may have been saved even when the import stopped, so the list is always reloaded;
+        ' the first resident of the file is selected when the import kept it.
+        LoadResidentsData("", "ALL", lvwassessments, listassessid, listresidents)
+        If first_lastname = "" And first_hic = "" Then Exit Sub
+        For i = 0 To listresidents.Items.Count - 1
+            If InStr(listresidents.Items(i), "Last Name=" & first_lastname & ",") > 0 And InStr(listresidents.Items(i), "HIC=" & first_hic & ",") > 0 Then
+                listresidents.SelectedIndex = i
+                Exit For
+            End If
+        Next i
     End Sub
 
     Private Sub mnusendto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnusendto.Click
-        ' Issue "Exchange".
+        Dim ids() As String
+        Dim thename As String
+        Dim i As Integer
+        If listassessid.Items.Count = 0 Then
+            FuMsg("Select a resident with assessments to send.")
+            Exit Sub
+        End If
+        ReDim ids(listassessid.Items.Count - 1)
+        For i = 0 To listassessid.Items.Count - 1
+            ids(i) = listassessid.Items(i).ToString
+        Next i
+        ' The proposed name is the resident's last name, from "n Last Name=..., First Name=...".
+        thename = listresidents.Text
+        thename = Trim(Split(Mid(thename, InStr(thename, "=") + 1), ",")(0))
+        Using dlg As New SaveFileDialog
+            dlg.Title = "Exchange file for the assessments of " & thename
+            dlg.InitialDirectory = pubExchangePath
+            dlg.FileName = Trim(ValidFileName(thename & " " & Format(Now, "yyyyMMdd"))) & ".txt"
+            dlg.ShowHelp = True
+            AddHandler dlg.HelpRequest, Sub() GetGeneralHelp(Me.Handle.ToInt32, IDH_exchangesendto)
+            If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            write_exchange_file(dlg.FileName, False, ids)
+        End Using
     End Sub
 
     ' ---- Review ----

@@ -931,9 +931,11 @@ L0:
                 ' InStr compares case-sensitively here, so only these exact spellings skip
                 ' quoting. A lower-case "filterid" would go through nullcheck and be stored as
                 ' quoted text. Values for the listed columns go in unquoted, so they must pass
-                ' IsSqlLiteralValue.
+                ' IsSqlLiteralValue; an empty one, as export writes a Null, goes in as Null.
                 If InStr(";workloadid;concurrent_assessment;FILTERID;COMPLETE_ON_FILTER;FILTER_ON_ALL_VARIABLES;", ";" & theitem & ";") = 0 Then
                     thevalue = nullcheck(thevalue)
+                ElseIf Trim(thevalue) = "" Then
+                    thevalue = "Null"
                 ElseIf Not IsSqlLiteralValue(thevalue) Then
                     Throw New ArgumentException("Invalid value for column " & theitem & ".")
                 End If

@@ -31,8 +31,15 @@ Public Class frmMsgBx
             lbl_font = btnNo.Font
             btnNo.Font = New Font(lbl_font.Name, pubFontSize, FontStyle.Regular)
         End If
-        If pubworkingwindowwidth > 0 Then lbl_message.MaximumSize = New Size(0.95 * pubworkingwindowwidth, 0)
         lbl_message.Text = pubtext
+        ' The label is as wide as the longest line, at most 95% of the working area, and as high as
+        ' the wrapped text. GetMaxWidth needs a font size, so before the preferences are read the
+        ' label keeps its own size.
+        If pubFontSize > 0 Then
+            lbl_message.AutoSize = False
+            lbl_message.Width = GetMaxWidth(pubtext)
+            AutoSizeHeight(lbl_message)
+        End If
         lbl_message.AccessibleName = pubtext
         btnYes.Top = lbl_message.Bottom + pubvertical_separation
         btnNo.Top = btnYes.Top

@@ -23,14 +23,15 @@ Public Class frmfilteredit
         Dim strfields As String = ""
         Dim strforms As String = ""
         issaved = False
-        ' Each type lists the items and screens of its own dictionary.
+        ' Each type lists the items and screens of its own dictionary; 3.0 filters serve every
+        ' 3.0 version and list the newest one.
         Select Case pubtype
             Case "SWB"
                 dictconn = SWBDictConn
                 dicttable = SWBDictTable
             Case "CYVATRA30"
                 dictconn = CYVATRADictConn
-                dicttable = CYVATRADictTable30
+                dicttable = CYVATRADictTable30_3_00_0
             Case Else
                 dictconn = CYVATRADictConn
                 dicttable = CYVATRADictTable

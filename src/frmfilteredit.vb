@@ -75,9 +75,10 @@ Public Class frmfilteredit
         intlen = Get_Item_Lengths(pubtype, "", dictconn, dicttable, "")
         If intlen < 30 Then intlen = 30
         intlistwidth = TextRenderer.MeasureText(New String("n"c, intlen), lst_items_in.Font).Width + 25
-        ' Two lists and the buttons between them must fit on the screen.
-        If 2 * intlistwidth + btn_items_add.Width + 6 * pubindent_separation > Screen.PrimaryScreen.Bounds.Width Then
-            intlistwidth = (Screen.PrimaryScreen.Bounds.Width - btn_items_add.Width - 6 * pubindent_separation) / 2
+        ' Two lists and the buttons between them take at most 80% of the screen width; a longer
+        ' line scrolls inside its list.
+        If 2 * intlistwidth + btn_items_add.Width + 6 * pubindent_separation > 0.8 * Screen.PrimaryScreen.Bounds.Width Then
+            intlistwidth = (0.8 * Screen.PrimaryScreen.Bounds.Width - btn_items_add.Width - 6 * pubindent_separation) / 2
         End If
 
         lbl_name.Left = pubindent_separation

@@ -243,11 +243,6 @@ Public Class frmfilteredit
             txt_name.Focus()
             Exit Sub
         End If
-        If Trim(txt_description.Text) = "" Then
-            FuMsg("Enter a filter description.")
-            txt_description.Focus()
-            Exit Sub
-        End If
         ' Names must be unique, because an update finds its filter by name.
         If pubname = "" AndAlso Get_Filter_Data("", Trim(txt_name.Text), strdescription, strfields, strforms, QCDataConn) Then
             FuMsg("A filter named " & Trim(txt_name.Text) & " already exists.")

@@ -1,0 +1,82 @@
+' The review window (issue "Review an assessment"): open to the item list, one item reviewed with
+' a skip rule firing, save and reopen. The grouper DLLs are missing, so their messages are answered.
+Public Class ReviewTests
+
+    Private Shared Function Put(ByVal s As String, ByVal pos As Integer, ByVal value As String) As String
+        Return Left(s, pos - 1) & value & Mid(s, pos + value.Length)
+    End Function
+
+    ' Rows for one resident with a 3.0 (A30) and a CYVATRA 2.x (A2X) assessment, both with a stored
+    ' item set, as the exchange import leaves them.
+    Private Shared Sub AddAssessments()
+        Dim r30 As String = Space(3688)
+        r30 = Put(r30, 1, "1") : r30 = Put(r30, 11, "NC") : r30 = Put(r30, 270, "01") : r30 = Put(r30, 272, "01")
+        r30 = Put(r30, 486, "20200115") : r30 = Put(r30, 646, "4232") : r30 = Put(r30, 660, "3242") : r30 = Put(r30, 3688, "%")
+        Dim r2x As String = Space(1812)
+        r2x = Put(r2x, 1, "B0A") : r2x = Put(r2x, 260, "011") : r2x = Put(r2x, 361, "20080315")
+        r2x = Put(r2x, 503, "3232") : r2x = Put(r2x, 517, "3232") : r2x = Put(r2x, 1812, "%")
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO FACILITY (fu_facility_id, NAME, STATE_id, facility_id, facility_instance, rural_urban) VALUES ('F1','Test Home','XX','F1','1','U')"))
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO PATIENT (fu_patient_id, state_id, resident_id, resident_instance, LAST_NAME, first_name, DOB, MEDICARE_NUM) VALUES ('P1','XX','R1','1','DOE','JANE','01/01/1940','123456789A')"))
+        For Each a As String() In {New String() {"A30", "01/15/2020", r30, "DEFAULT", "01"}, New String() {"A2X", "03/15/2008", r2x, "ADMISSIO", "1"}}
+            Assert.True(TransactionExecute(QCDataConn, "INSERT INTO ASSESSMENT (fu_asmt_id, state_id, asmt_id, asmt_instance, fu_facility_id, fu_patient_id, ASMT_PRIMARY_REASON, ASMT_SECONDARY_REASON, asmt_reference_date, ASMT_STRING, medicare_set_code, screensetname, screens, mdstandu, mdsfacop) VALUES ('" & a(0) & "','XX','1','1','F1','P1','01','01','" & a(1) & "','" & a(2) & "','','" & a(3) & "','" & a(4) & "','','0')"))
+        Next
+    End Sub
+
+    Private Shared Function NewReview(ByVal id As String, ByVal thetype As String) As frmreview
+        Dim frm As New frmreview
+        frm.pubassessment_id = id
+        frm.pubtype = thetype
+        frm.pubard = "01/15/2020"
+        Return frm
+    End Function
+
+    Private Shared Function Row(ByVal frm As frmreview, ByVal location As String) As ListViewItem
+        Return frm.lvw_items.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.StartsWith(location & "."))
+    End Function
+
+    Public Sub New()
+        TestDb.Fresh()
+        pubFontSize = 10
+        pubuserid = "ADMIN"
+        AddAssessments()
+    End Sub
+
+    <Theory>
+    <InlineData("A30", "CYVATRA30_9", "A0310A")>
+    <InlineData("A2X", "CYVATRA", "G1AA")>
+    Public Sub Opens_to_the_default_item_list(ByVal id As String, ByVal thetype As String, ByVal location As String)
+        Using answers As New ModalAnswers()
+            Using frm As frmreview = NewReview(id, thetype)
+                Assert.True(frm.OpenReview())
+                Assert.Equal("", Row(frm, location).SubItems(3).Text)
+                Assert.DoesNotContain(frm.lvw_items.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(1).Text.StartsWith("FILLER"))
+                Assert.Equal("Match Score", frm.lvw_scores.Items(5).SubItems(1).Text)
+                Assert.Equal("!", Get_Single_value("select isinuse from assessment where fu_asmt_id='" & id & "'", QCDataConn))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_reviewed_item_fires_its_skip_rule_and_survives_save_and_reopen()
+        Using answers As New ModalAnswers()
+            Dim frm As frmreview = NewReview("A30", "CYVATRA30_9")
+            Assert.True(frm.OpenReview())
+            frm.Show()
+            frm.ApplyItemReview(Row(frm, "A0310A").Index, "99", "2", "checked chart")
+            Assert.Equal({"None of the above", "No", "Coding error", "Yes"}, Row(frm, "A0310A").SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(3).Select(Function(s) s.Text).ToArray())
+            Assert.Equal("DISABLED", Row(frm, "A0310B").SubItems(3).Text)
+            Assert.True(frm.SaveReview("I"))
+            frm.Close()
+            Assert.Equal("", Get_Single_value("select isinuse from assessment where fu_asmt_id='A30'", QCDataConn))
+
+            frm = NewReview("A30", "CYVATRA30_9")
+            Assert.True(frm.OpenReview())
+            Assert.Equal({"None of the above", "No", "Coding error", "Yes"}, Row(frm, "A0310A").SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(3).Select(Function(s) s.Text).ToArray())
+            Assert.Equal("DISABLED", Row(frm, "A0310B").SubItems(3).Text)
+            Assert.True(frm.SaveReview("C"))
+            frm.Dispose()
+            Assert.Equal("C", Get_Single_value("select status from export where fu_asmt_id='A30'", QCDataConn))
+        End Using
+    End Sub
+
+End Class

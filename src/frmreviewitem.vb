@@ -274,4 +274,12 @@ Public Class frmreviewitem
         SpeakOut(Replace(sender.text, "&", ""))
     End Sub
 
+    Private Sub frmreviewitem_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The opener drops this window without disposing it. Under Mono a message form it still
+        ' owns would, when finalized, lay this window out again with its fonts already freed.
+        For Each f As Form In Me.OwnedForms
+            f.Owner = Nothing
+        Next
+    End Sub
+
 End Class

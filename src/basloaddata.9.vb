@@ -307,6 +307,36 @@ Module basloaddata
         ResizeListView(listview1)
     End Sub
 
+    ''' <summary>
+    ''' Splits the selected line of listresidents (as LoadResidentsData writes it) into last name,
+    ''' first name, HIC and DOB. A resident must be selected.
+    ''' </summary>
+    Public Sub ParseResidentLine(ByVal listresidents As System.Windows.Forms.ListBox, ByRef residentlast As String, ByRef residentfirst As String, ByRef residentmedicare As String, ByRef residentdob As String)
+        Dim p() As String
+        Dim c As String
+        Dim rec_values As String
+        ' The selected resident line must contain the exact separators ",   First Name=", ",
+        ' HIC=" and ",   DOB=". Those separators become character 27 so that commas inside a value
+        ' do not split it. If one separator is missing, p has fewer than four parts and p(3)
+        ' raises an error.
+        c = Convert.ToChar(27)
+        rec_values = listresidents.Items(listresidents.SelectedIndex) & ","
+        rec_values = Replace(rec_values, Chr(9), "")
+        rec_values = Replace(rec_values, ",   First Name=", c & "   First Name=")
+        rec_values = Replace(rec_values, ",   HIC=", c & "   HIC=")
+        rec_values = Replace(rec_values, ",   DOB=", c & "   DOB=")
+        ' This removes the comma added above, then ends the text with character 27. Split
+        ' therefore returns a trailing empty part.
+        rec_values = Mid(rec_values, 1, Len(rec_values) - 1)
+        rec_values = rec_values & c
+        p = Split(rec_values, c)
+        ' Each value is the trimmed text after the first "=" in its part.
+        residentlast = Trim(Mid(p(0), InStr(p(0), "=") + 1, 999))
+        residentfirst = Trim(Mid(p(1), InStr(p(1), "=") + 1, 999))
+        residentmedicare = Trim(Mid(p(2), InStr(p(2), "=") + 1, 999))
+        residentdob = Trim(Mid(p(3), InStr(p(3), "=") + 1, 999))
+    End Sub
+
     Public Function LoadAssessmentsData(ByRef listview1 As System.Windows.Forms.ListView, ByVal select_item As Boolean, ByVal listassessid As System.Windows.Forms.ListBox, ByVal assessment_id As String, ByRef listresidents As System.Windows.Forms.ListBox) As Integer
 
         Dim item As ListViewItem
@@ -316,37 +346,15 @@ Module basloaddata
         Dim assess_type As String
         Dim reason As String
         Dim rectype As String
-        Dim p() As String
         Dim residentlast As String = ""
         Dim residentfirst As String = ""
         Dim residentmedicare As String = ""
         Dim residentdob As String = ""
-        Dim c As String
-        Dim rec_values As String
         listview1.Items.Clear()
         listassessid.Items.Clear()
 
-        ' The selected resident line must contain the exact separators ",   First Name=", ",
-        ' HIC=" and ",   DOB=". Those separators become character 27 so that commas inside a value
-        ' do not split it. If one separator is missing, p has fewer than four parts and p(3)
-        ' raises an error.
         If listresidents.SelectedItems.Count > 0 Then
-            c = Convert.ToChar(27)
-            rec_values = listresidents.Items(listresidents.SelectedIndex) & ","
-            rec_values = Replace(rec_values, Chr(9), "")
-            rec_values = Replace(rec_values, ",   First Name=", c & "   First Name=")
-            rec_values = Replace(rec_values, ",   HIC=", c & "   HIC=")
-            rec_values = Replace(rec_values, ",   DOB=", c & "   DOB=")
-            ' This removes the comma added above, then ends the text with character 27. Split
-            ' therefore returns a trailing empty part.
-            rec_values = Mid(rec_values, 1, Len(rec_values) - 1)
-            rec_values = rec_values & c
-            p = Split(rec_values, c)
-            ' Each value is the trimmed text after the first "=" in its part.
-            residentlast = Trim(Mid(p(0), InStr(p(0), "=") + 1, 999))
-            residentfirst = Trim(Mid(p(1), InStr(p(1), "=") + 1, 999))
-            residentmedicare = Trim(Mid(p(2), InStr(p(2), "=") + 1, 999))
-            residentdob = Trim(Mid(p(3), InStr(p(3), "=") + 1, 999))
+            ParseResidentLine(listresidents, residentlast, residentfirst, residentmedicare, residentdob)
         Else
             ' With no resident selected, both lists stay empty.
             Exit Function

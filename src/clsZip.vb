@@ -142,7 +142,8 @@ Module basZip
   End Sub
   ''' <summary>
   ''' ZipContents is replaced by a new Collection. Each entry adds name, date, uncompressed size and
-  ''' compressed size as strings.
+  ''' compressed size as strings, under the keys NAME, DATE, SIZE_UNCOMPRESSED and SIZE_COMPRESSED
+  ''' followed by the entry's number (1 for the first entry).
   ''' </summary>
   Public Sub GetZipContents(ByVal ZipFileName As String, ByRef ZipContents As Collection)
     'read/get contents of the zipped file
@@ -150,6 +151,7 @@ Module basZip
     Dim fileStr As FileStream
     Dim objZip As ZipInputStream
     Dim objZipEntry As ZipEntry
+    Dim entrynumber As Integer = 0
 
     'Create the ZipInputStream instance by creating a new FileStream instance and calling the
     'File classes OpenRead method.
@@ -166,10 +168,11 @@ Module basZip
       ZipContents = New Collection
       objZipEntry = objZip.GetNextEntry
       Do Until IsNothing(objZipEntry)
-        ZipContents.Add(objZipEntry.Name.ToString, "NAME")
-        ZipContents.Add(objZipEntry.DateTime.ToString, "DATE")
-        ZipContents.Add(objZipEntry.Size.ToString, "SIZE_UNCOMPRESSED")
-        ZipContents.Add(objZipEntry.CompressedSize.ToString, "SIZE_COMPRESSED")
+        entrynumber = entrynumber + 1
+        ZipContents.Add(objZipEntry.Name.ToString, "NAME" & entrynumber)
+        ZipContents.Add(objZipEntry.DateTime.ToString, "DATE" & entrynumber)
+        ZipContents.Add(objZipEntry.Size.ToString, "SIZE_UNCOMPRESSED" & entrynumber)
+        ZipContents.Add(objZipEntry.CompressedSize.ToString, "SIZE_COMPRESSED" & entrynumber)
         objZipEntry = objZip.GetNextEntry
       Loop
 

@@ -75,25 +75,88 @@ Public Class frmmain
     ' ---- File ----
 
     Private Sub mnubackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnubackup.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        ' The five databases are zipped into a new dated file in the backup folder.
+        Dim FilesToZip As New Collection
+        Dim afile As clsFilesToZip
+        Dim dbfile As String
+        Dim zipfile As String
+        Try
+            For Each dbfile In New String() {"mdsdave.mdb", "mdsdict.mdb", "swbdict.mdb", "icd9.mdb", "icd10.mdb"}
+                afile = New clsFilesToZip
+                afile.FileName = pubapppath & dbfile
+                afile.FileDateTime = FileDateTime(afile.FileName)
+                FilesToZip.Add(afile)
+            Next
+            zipfile = pubBackupPath & "mdsqcbackup" & Format(Now, "yyyyMMddHHmmss") & ".zip"
+            ZipFiles(FilesToZip, zipfile)
+            FuMsg("The databases were backed up to " & zipfile & ".")
+        Catch ex As Exception
+            FuMsg("Could not back up the databases: " & ex.Message)
+        End Try
     End Sub
 
     Private Sub mnurestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnurestore.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        ' A backup zip is picked, its files are listed for confirmation and then unzipped into the
+        ' application folder over the databases there.
+        Dim zipfile As String
+        Dim contents As Collection = Nothing
+        Dim names As String = ""
+        Dim i As Integer
+        If Not check_other_users(pubuserid, "") Then Exit Sub
+        zipfile = PickFile("restore", pubBackupPath, True)
+        If zipfile = "" Then Exit Sub
+        Try
+            GetZipContents(zipfile, contents)
+            For i = 1 To contents.Count \ 4
+                names = names & contents("NAME" & i) & "   " & contents("DATE" & i) & vbCrLf
+            Next
+            If FuYesNoMsg("The following files will be restored to " & pubapppath & ", replacing the files there:" & vbCrLf & vbCrLf & names & vbCrLf & "Continue?") = vbNo Then
+                Exit Sub
+            End If
+            UnzipFile(zipfile, False, pubapppath)
+            FuMsg("The files were restored from " & zipfile & ".")
+        Catch ex As Exception
+            FuMsg("Could not restore the databases: " & ex.Message)
+        End Try
+        btnsearch_Click(sender, e)
     End Sub
 
     Private Sub mnudeleteresident_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnudeleteresident.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        Dim residentlast As String = ""
+        Dim residentfirst As String = ""
+        Dim residentmedicare As String = ""
+        Dim residentdob As String = ""
+        If listresidents.SelectedItems.Count = 0 Then
+            FuMsg("A Resident must be selected to delete.")
+            listresidents.Focus()
+            Exit Sub
+        End If
+        ParseResidentLine(listresidents, residentlast, residentfirst, residentmedicare, residentdob)
+        If Delete_Resident(residentlast, residentfirst, residentmedicare, residentdob) Then
+            btnsearch_Click(sender, e)
+        End If
     End Sub
 
     Private Sub mnudeleteassessment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnudeleteassessment.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        If lvwassessments.SelectedIndices.Count = 0 Then
+            FuMsg("An Assessment must be selected to delete.")
+            lvwassessments.Focus()
+            Exit Sub
+        End If
+        ' listassessid holds each row's id at the row's index.
+        If Delete_Assessment(listassessid.Items(lvwassessments.SelectedIndices(0))) Then
+            LoadAssessmentsData(lvwassessments, True, listassessid, "", listresidents)
+        End If
     End Sub
 
     ' ---- Administration ----
 
     Private Sub mnuusers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuusers.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        If check_other_users(pubuserid, "") Then
+            Dim frm As New frmuserslist
+            frm.ShowDialog()
+            frm = Nothing
+        End If
     End Sub
 
     Private Sub mnufilters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnufilters.Click
@@ -137,41 +200,57 @@ Public Class frmmain
     ' ---- Options ----
 
     Private Sub mnubackuppath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnubackuppath.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        pubBackupPath = QualifyPath(PickFolder("backup", pubBackupPath, False))
+        Write_Preferences_XML(pubapppath & pubpreference_file)
     End Sub
 
     Private Sub mnuexchangepath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuexchangepath.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        pubExchangePath = QualifyPath(PickFolder("exchange data", pubExchangePath, False))
+        Write_Preferences_XML(pubapppath & pubpreference_file)
     End Sub
 
     Private Sub mnuimportpath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuimportpath.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        pubImportPath = QualifyPath(PickFolder("import", pubImportPath, False))
+        Write_Preferences_XML(pubapppath & pubpreference_file)
     End Sub
 
     Private Sub mnureportspath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnureportspath.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        pubReportPath = QualifyPath(PickFolder("reports", pubReportPath, False))
+        Write_Preferences_XML(pubapppath & pubpreference_file)
     End Sub
 
     Private Sub mnufontsize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnufontsize.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        Dim answer As String
+        answer = InputBox("Enter the font size (for example 8, 10 or 14):", "Font Size", CStr(pubFontSize))
+        ' An empty answer is Cancel.
+        If answer.Trim = "" Then Exit Sub
+        If Not IsNumeric(answer) OrElse CInt(answer) <= 0 Then
+            FuMsg("The font size must be a whole number greater than 0.")
+            Exit Sub
+        End If
+        pubFontSize = CInt(answer)
+        Write_Preferences_XML(pubapppath & pubpreference_file)
+        FuMsg("The font size " & pubFontSize & " is used in windows opened from now on.")
     End Sub
 
     Private Sub mnuscreenreader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuscreenreader.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        ' The item checks itself on click.
+        UsingSAPI = mnuscreenreader.Checked
+        Write_Preferences_XML(pubapppath & pubpreference_file)
     End Sub
 
     Private Sub mnutestvoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnutestvoice.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        TestSpeak("This is a test of the CYVATRA QC voice.")
     End Sub
 
     ' ---- Help ----
 
     Private Sub mnucontents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnucontents.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        GetGeneralHelp(Me.Handle.ToInt32, IDH_help)
     End Sub
 
     Private Sub mnuraimanual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuraimanual.Click
-        ' Issue "Main window: delete, users, options, help, speech test, backup and restore".
+        ViewRAIManual("INTRO")
     End Sub
 
 End Class

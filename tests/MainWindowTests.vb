@@ -1,65 +1,203 @@
+' The main window (issues 4 and 5): logon check, the resident and assessment lists, and the File,
+' Administration and Options jobs run from the window's own menus on a fresh copy of the databases.
 Public Class MainWindowTests
 
-    Private Shared Function TempDir() As String
-        Dim d As String = Path.Combine(Path.GetTempPath(), "mw" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(d)
-        Return d & Path.DirectorySeparatorChar
+    ' One resident (DOE, JOHN) with a 3.0 assessment (type code NC, version 1.17.2) and a 2.x one.
+    Private Shared Sub SeedResident()
+        Dim s30 As String = Space(3688)
+        s30 = Left(s30, 10) & "NC " & Mid(s30, 14)
+        s30 = Left(s30, 23) & "1.17.2    " & Mid(s30, 34)
+        s30 = Left(s30, 485) & "20200115" & Mid(s30, 494)
+        Dim s2x As String = "B0" & Space(39) & "2.0.1" & Space(1766)
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO PATIENT (fu_patient_id, last_name, first_name, medicare_num, dob) VALUES ('P1','DOE','JOHN','123456789A','01/01/1940')"))
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO STAY (fu_mr_id, fu_patient_id) VALUES ('S1','P1')"))
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO ASSESSMENT (fu_asmt_id, fu_patient_id, asmt_reference_date, asmt_string) VALUES ('A30','P1','01/15/2020','" & s30 & "')"))
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO ASSESSMENT (fu_asmt_id, fu_patient_id, asmt_reference_date, asmt_string) VALUES ('A2X','P1','03/10/2009','" & s2x & "')"))
+    End Sub
+
+    Private Shared Function Count(ByVal sql As String) As Integer
+        Return OpenRecordset(sql, QCDataConn).Tables("BASE").Rows.Count
+    End Function
+
+    ' The main window as Main shows it to an administrator.
+    Private Shared Function OpenMain() As frmmain
+        pubFontSize = 10
+        pubuserid = "ADMIN"
+        pubrights = "A"
+        Dim f As New frmmain
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Rows(ByVal lv As ListView) As String()
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(x) x.Text))).ToArray()
     End Function
 
     <Fact>
-    Public Sub Preferences_survive_a_restart()
-        Dim dir As String = TempDir()
-        pubapppath = dir
-        pubBackupPath = dir & "b1\" : pubExchangePath = dir & "e1\" : pubImportPath = "" : pubReportPath = dir & "r1\"
-        pubFontSize = 12 : UsingSAPI = True
-        Write_Preferences_XML(dir & pubpreference_file)
-        pubBackupPath = "" : pubExchangePath = "" : pubReportPath = "" : pubFontSize = 8 : UsingSAPI = False
-        Load_Preferences_XML(dir & pubpreference_file)
-        Assert.Equal(dir & "b1\", pubBackupPath)
-        Assert.Equal(dir & "e1\", pubExchangePath)
-        Assert.Equal(dir & "import\", pubImportPath)
-        Assert.Equal(dir & "r1\", pubReportPath)
-        Assert.Equal(12, pubFontSize)
-        Assert.True(UsingSAPI)
-        pubFontSize = 8 : UsingSAPI = False
-        Write_Preferences_XML(dir & pubpreference_file)
+    Public Sub Logon_accepts_the_user_and_names_a_wrong_id_or_password()
+        TestDb.Fresh()
+        pubFontSize = 10
+        Using answers As New ModalAnswers()
+            Assert.Equal(0, Check_User_Password("admin", "admin"))
+            Assert.Equal(1, Check_User_Password("nobody", "admin"))
+            Assert.Equal(2, Check_User_Password("admin", "wrong"))
+            Assert.Equal(2, answers.Seen.Count)
+            Assert.Contains("Invalid User ID", answers.Seen(0))
+            Assert.Contains("Invalid Password", answers.Seen(1))
+        End Using
     End Sub
 
     <Fact>
-    Public Sub Test_voice_speaks_the_text()
+    Public Sub Main_window_lists_the_resident_and_both_assessments_and_searches()
+        TestDb.Fresh()
+        SeedResident()
+        Dim f As frmmain = OpenMain()
+        Try
+            Assert.Equal({"1 Last Name=DOE,   First Name=JOHN,   HIC=123456789A,   DOB=01/01/1940"}, f.listresidents.Items.Cast(Of String).ToArray())
+            Dim shown As String() = Rows(f.lvwassessments)
+            Assert.Equal(2, shown.Length)
+            ' Ordered by the reference date as text.
+            Assert.StartsWith("CYVATRA30_9|1.17.2|", shown(0))
+            Assert.EndsWith("|01/15/2020|Not Reviewed", shown(0))
+            Assert.StartsWith("CYVATRA|2.0.1|", shown(1))
+            Assert.EndsWith("|03/10/2009|Not Reviewed", shown(1))
+            Assert.Equal({"A30", "A2X"}, f.listassessid.Items.Cast(Of String).ToArray())
+            f.opthic.Checked = True
+            f.txtsearch.Text = "999"
+            f.btnsearch.PerformClick()
+            Assert.Equal(0, f.listresidents.Items.Count)
+            f.txtsearch.Text = "1234"
+            f.btnsearch.PerformClick()
+            Assert.Equal(1, f.listresidents.Items.Count)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Delete_assessment_removes_the_selected_row()
+        TestDb.Fresh()
+        SeedResident()
+        Dim f As frmmain = OpenMain()
+        Try
+            Assert.Equal(0, f.lvwassessments.SelectedIndices(0))
+            Using answers As New ModalAnswers(DialogResult.Yes, DialogResult.Yes)
+                f.mnudeleteassessment.PerformClick()
+            End Using
+            Assert.Equal({"A2X"}, f.listassessid.Items.Cast(Of String).ToArray())
+            Assert.Equal(0, Count("select * from assessment where fu_asmt_id='A30'"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Delete_resident_removes_the_selected_resident()
+        TestDb.Fresh()
+        SeedResident()
+        Dim f As frmmain = OpenMain()
+        Try
+            Using answers As New ModalAnswers(DialogResult.Yes, DialogResult.Yes)
+                f.mnudeleteresident.PerformClick()
+            End Using
+            Assert.Equal(0, f.listresidents.Items.Count)
+            Assert.Equal(0, Count("select * from patient") + Count("select * from stay"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Users_a_new_user_logs_on_and_self_and_last_administrator_are_kept()
+        TestDb.Fresh()
+        pubFontSize = 10
+        pubuserid = "ADMIN"
+        Dim edit As New frmuseredit
+        edit.Show()
+        edit.txt_userid.Text = "jdoe"
+        edit.txt_password.Text = "Secret"
+        edit.txt_lastname.Text = "Doe"
+        edit.txt_firstname.Text = "Jane"
+        edit.btn_ok.PerformClick()
+        Assert.Equal("jdoe", edit.pubsaveduserid)
+        Assert.Equal(0, Check_User_Password("JDOE", "secret"))
+
+        Dim list As New frmuserslist
+        list.Show()
+        Try
+            Assert.Equal({"ADMIN|Administrator|QC", "jdoe|Doe|Jane"}, Rows(list.lstusers))
+            Using answers As New ModalAnswers(DialogResult.OK, DialogResult.OK, DialogResult.Yes)
+                list.lstusers.Items(0).Selected = True
+                list.btn_delete.PerformClick()
+                Assert.Contains("You are currently logged on as this user", answers.Seen(0))
+                pubuserid = "jdoe"
+                list.btn_delete.PerformClick()
+                Assert.Contains("last user with Administration rights", answers.Seen(1))
+                pubuserid = "ADMIN"
+                list.lstusers.Items(1).Selected = True
+                list.btn_delete.PerformClick()
+            End Using
+            Assert.Equal({"ADMIN|Administrator|QC"}, Rows(list.lstusers))
+        Finally
+            list.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Preferences_survive_a_restart()
+        Dim dir As String = TestDb.Fresh() & Path.DirectorySeparatorChar
+        pubBackupPath = dir & "b1\" : pubExchangePath = dir & "e1\" : pubImportPath = "" : pubReportPath = dir & "r1\"
+        pubFontSize = 12 : UsingSAPI = True
+        Write_Preferences_XML(pubapppath & pubpreference_file)
+        pubBackupPath = "" : pubExchangePath = "" : pubReportPath = "" : pubFontSize = 8 : UsingSAPI = False
+        Load_Preferences_XML(pubapppath & pubpreference_file)
+        Assert.Equal({dir & "b1\", dir & "e1\", pubapppath & "import\", dir & "r1\"}, {pubBackupPath, pubExchangePath, pubImportPath, pubReportPath})
+        Assert.Equal(12, pubFontSize)
+        Assert.True(UsingSAPI)
+        pubFontSize = 8 : UsingSAPI = False
+        Write_Preferences_XML(pubapppath & pubpreference_file)
+    End Sub
+
+    <Fact>
+    Public Sub Backup_zips_the_five_databases_and_restore_brings_them_back()
+        Dim dir As String = TestDb.Fresh()
+        pubBackupPath = QualifyPath(Path.Combine(dir, "backup"))
+        Directory.CreateDirectory(pubBackupPath)
+        Dim f As frmmain = OpenMain()
+        Try
+            Using answers As New ModalAnswers()
+                f.mnubackup.PerformClick()
+                Assert.Contains("backed up", answers.Seen.Single())
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+        Dim zip As String = Directory.GetFiles(pubBackupPath, "*.zip").Single()
+        Dim contents As Collection = Nothing
+        GetZipContents(zip, contents)
+        Assert.Equal({"mdsdave.mdb", "mdsdict.mdb", "swbdict.mdb", "icd9.mdb", "icd10.mdb"}, Enumerable.Range(1, contents.Count \ 4).Select(Function(i) CStr(contents("NAME" & i))).ToArray())
+
+        Assert.True(TransactionExecute(QCDataConn, "DELETE FROM USERS"))
+        UnzipFile(zip, False, pubapppath)
+        Assert.Equal(1, Count("select * from users where userid='ADMIN'"))
+    End Sub
+
+    <Fact>
+    Public Sub Test_voice_speaks_through_the_voice()
+        TestDb.Fresh()
+        Dim f As frmmain = OpenMain()
         Dim out As New StringWriter
         Dim old As TextWriter = System.Console.Out
         Voice = CreateObject("SAPI.SpVoice")
         System.Console.SetOut(out)
         Try
-            TestSpeak("Testing the voice")
+            f.mnutestvoice.PerformClick()
         Finally
             System.Console.SetOut(old)
+            f.Dispose()
         End Try
-        Assert.Contains("Testing the voice", out.ToString())
-    End Sub
-
-    <Fact>
-    Public Sub Backup_zip_holds_the_five_files_and_restore_brings_them_back()
-        Dim dir As String = TempDir()
-        Dim names() As String = {"mdsdave.mdb", "mdsdict.mdb", "swbdict.mdb", "icd9.mdb", "icd10.mdb"}
-        Dim files As New Collection
-        For Each n As String In names
-            File.WriteAllText(dir & n, "data of " & n)
-            files.Add(New clsFilesToZip With {.FileName = dir & n, .FileDateTime = Now})
-        Next
-        ZipFiles(files, dir & "backup.zip")
-        Dim contents As Collection = Nothing
-        GetZipContents(dir & "backup.zip", contents)
-        Assert.Equal(20, contents.Count)
-        Assert.Equal(names, Enumerable.Range(1, 5).Select(Function(i) CStr(contents("NAME" & i))).ToArray())
-        For Each n As String In names
-            File.WriteAllText(dir & n, "changed")
-        Next
-        UnzipFile(dir & "backup.zip", False, dir)
-        For Each n As String In names
-            Assert.Equal("data of " & n, File.ReadAllText(dir & n))
-        Next
+        Assert.Contains("This is a test of the CYVATRA QC voice.", out.ToString())
     End Sub
 
 End Class

@@ -44,6 +44,7 @@ Public Class frmuseredit
         txt_lastname.Left = textleft
         txt_firstname.Left = textleft
         txt_rights.Left = textleft
+        lbl_userid.Top = txt_userid.Top
         lbl_password.Top = txt_userid.Bottom + pubvertical_separation
         lbl_lastname.Top = lbl_password.Top + txt_password.Height + pubvertical_separation
         lbl_firstname.Top = lbl_lastname.Top + txt_lastname.Height + pubvertical_separation

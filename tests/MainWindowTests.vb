@@ -122,6 +122,7 @@ Public Class MainWindowTests
         edit.btn_ok.PerformClick()
         Assert.Equal("jdoe", edit.pubsaveduserid)
         Assert.Equal(0, Check_User_Password("JDOE", "secret"))
+        edit.Dispose()
 
         Dim list As New frmuserslist
         list.Show()

@@ -25,6 +25,35 @@ Partial Public Class frmreviewp1b_calculator
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' OK copies the grid into the caller's arrays and the totals (box 8 = days, box 9 = minutes) into
+    ''' pubp1b_values in the slot order of Load_P1b_item_array, then closes without the prompt.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim bases() As String = {"txt_sp", "txt_oc", "txt_ph", "txt_re", "txt_psy"}
+        Dim j As Integer
+        Save_P1B_Calculator_cells(Me, itemnumber, dogroup, pubp1b_detail_arr, pubp1b_group_detail_arr)
+        For j = If(itemnumber = -1, 0, itemnumber - 1) To If(itemnumber = -1, 4, itemnumber - 1)
+            pubp1b_values(2 * j) = Me.Controls(bases(j) & "8").Text
+            pubp1b_values(2 * j + 1) = Me.Controls(bases(j) & "9").Text
+        Next j
+        pubcancel = False
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        pubcancel = True
+        Me.Close()
+    End Sub
+
+    Private Sub btnOK_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.GotFocus
+        SpeakOut(Replace(sender.text, "&", ""))
+    End Sub
+
+    Private Sub btnCancel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.GotFocus
+        SpeakOut(Replace(sender.text, "&", ""))
+    End Sub
+
 #Region "Private Sub frmreviewp1b_calculator_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested"
     Private Sub frmreviewp1b_calculator_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 

@@ -19,7 +19,7 @@ Partial Public Class frmreviewp1b_calculator
 
     Private Sub txt_gsp6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp6.GotFocus
         ' Passes the box's current text and its AccessibleName. Every entry box here passes the
-        ' same 18 and empty string, and all but txt_ph8 pass False.
+        ' same 18 and empty string, and only the total boxes (8 and 9) pass True.
         Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
     End Sub
 
@@ -400,5 +400,135 @@ Partial Public Class frmreviewp1b_calculator
 
     Private Sub txt_sp6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_sp6.GotFocus
         Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_sp6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_sp6.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_sp6_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_sp6.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_sp6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_sp6.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
+    End Sub
+
+    Private Sub txt_sp7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_sp7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_sp7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_sp7.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_sp7_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_sp7.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_sp7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_sp7.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
+    End Sub
+
+    Private Sub txt_sp8_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_sp8.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
+    End Sub
+
+    Private Sub txt_sp8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_sp8.TextChanged
+    End Sub
+
+    Private Sub txt_sp9_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_sp9.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
+    End Sub
+
+    Private Sub txt_sp9_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_sp9.TextChanged
+    End Sub
+
+    Private Sub txt_gsp1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp1.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gsp1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_gsp1.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_gsp1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_gsp1.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_gsp1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp1.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
+    End Sub
+
+    Private Sub txt_gsp2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp2.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gsp2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_gsp2.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_gsp2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_gsp2.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_gsp2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp2.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
+    End Sub
+
+    Private Sub txt_gsp3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp3.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gsp3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_gsp3.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_gsp3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_gsp3.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_gsp3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp3.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
+    End Sub
+
+    Private Sub txt_gsp4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp4.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gsp4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_gsp4.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        If ValidNumber(e.KeyChar, KeyAscii) = True Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub txt_gsp4_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt_gsp4.MouseUp
+        If Not IsNumeric(sender.text) Then sender.text = ""
+    End Sub
+
+    Private Sub txt_gsp4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp4.TextChanged
+        Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
     End Sub
 End Class

@@ -441,4 +441,123 @@ Partial Public Class frmreviewp1b_calculator
         End If
     End Sub
 
+    Private Sub txt_gsp5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp5.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gsp7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gsp7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc1.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc3.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc4.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc5.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc1.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc2.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc3.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc5.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc6.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_goc7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_goc7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph1.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph2.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph3.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph4.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph5.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph6.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_ph7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph1.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph2.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph3.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph4.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph5.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph6.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_gph7_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_gph7.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", False)
+    End Sub
+
+    Private Sub txt_oc8_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc8.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
+    End Sub
+
+    Private Sub txt_oc9_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_oc9.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
+    End Sub
+
+    Private Sub txt_ph9_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ph9.GotFocus
+        Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
+    End Sub
 End Class

@@ -340,7 +340,7 @@ Partial Public Class frmreviewp1b_calculator
         End If
     End Sub
     ''' <summary>
-    ''' Shared by every sp, gsp, oc and goc Validating handler, so changing it changes all of those
+    ''' Shared by the Validating handler of every minutes box, so changing it changes all of those
     ''' boxes at once. It returns True for a blank box or a number no greater than 1440, the minutes
     ''' in one day (24 × 60 = 1440).
     ''' </summary>
@@ -487,6 +487,207 @@ Partial Public Class frmreviewp1b_calculator
             e.Cancel = True
         End If
     End Sub
+    Private Sub txt_goc2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc2.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
 
+    Private Sub txt_goc3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc3.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
 
+    Private Sub txt_goc4_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc4.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_goc5_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc5.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_goc6_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc6.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_goc7_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_goc7.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph1.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph2.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph3.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph4_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph4.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph5_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph5.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph6_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph6.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_ph7_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ph7.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph1.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph2.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph3.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph4_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph4.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph5_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph5.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph6_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph6.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_gph7_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_gph7.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re1.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re2.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re3.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re4_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re4.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re5_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re5.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re6_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re6.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_re7_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_re7.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy1.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy2.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy3.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy4_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy4.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy5_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy5.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy6_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy6.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txt_psy7_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_psy7.Validating
+        If valid_time(sender.text) = False Then
+            e.Cancel = True
+        End If
+    End Sub
 End Class

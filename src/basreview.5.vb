@@ -100,7 +100,7 @@ Partial Module basreview
                         & ", 23cA=" & IIf(e23ca = "", "Blank", e23ca) & ")" & vbCrLf
                     ElseIf (e30a = "2" And (e30b = "2" Or e30b = "3" Or e30b = "4" Or e30b = "5")) Then
                         eatings = 3
-                        the_explanation = "29b = 1 and 30a = 2 and K6b = " & e30b
+                        the_explanation = "29b = 1 and 30a = 2 and 30b = " & e30b
                         readthese_part_2 = "   (Other relevant values 29a=" & IIf(e29a = "", "Blank", e29a) _
                         & ", 23cA=" & IIf(e23ca = "", "Blank", e23ca) & ")" & vbCrLf
                     End If

@@ -299,13 +299,16 @@ Public Class frmreview
         review_value = v.ajudval & ""
         reason = v.reason & ""
         notes = v.notes & ""
-        ' do_p1b stays False here: the P1B calculator hookup (issue 9) decides it (e.g. with
-        ' Get_P1b_item_number) and copies p1b_values back when calculator_option is set.
+        ' P1B/38B items go through the options list (and maybe the calculator) first.
         If ReviewItem(pubtype, CStr(v.edittype), lvw_items.Items(row).SubItems(1).Text, "Original Value:", lvw_items.Items(row).SubItems(2).Text, _
-                      review_value, reason, notes, False, v.fieldname, v.location, v.length, reason_collection, v.lookup, _
+                      review_value, reason, notes, Get_P1b_item_number(v.location) > 0, v.fieldname, v.location, v.length, reason_collection, v.lookup, _
                       p1b_detail_arr, p1b_group_detail_arr, p1b_values, mvars, calculator_option, _
                       v.number_maximum, v.number_minimum, v.number_maximum_text, v.number_minimum_text, v.date_partial, v.read_only Or v.disabled) Then
-            ApplyItemReview(row, review_value, reason, notes)
+            If calculator_option <> "" Then
+                ApplyCalculatorTotals(calculator_option, v.location)
+            Else
+                ApplyItemReview(row, review_value, reason, notes)
+            End If
             If row < lvw_items.Items.Count Then
                 lvw_items.Items(row).Selected = True
                 lvw_items.Items(row).Focused = True
@@ -348,6 +351,38 @@ Public Class frmreview
         RefreshScores(True, False)
     End Sub
 
+    ''' <summary>
+    ''' Writes the calculator totals into the P1B/38B items (Load_P1b_item_array order): all of them
+    ''' after "ALL", only the pair of the reviewed item after "SINGLE". An "N/A" total belongs to an
+    ''' item outside the item set and is skipped.
+    ''' </summary>
+    Friend Sub ApplyCalculatorTotals(ByVal calculator_option As String, ByVal location As String)
+        Dim items(9) As String
+        Dim i, z As Integer
+        Load_P1b_item_array(pubtype, items)
+        For i = 0 To 9
+            If items(i) <> "" AndAlso p1b_values(i) & "" <> "N/A" AndAlso (calculator_option = "ALL" OrElse Get_P1b_item_number(items(i)) = Get_P1b_item_number(location)) Then
+                z = ItemPositionOf(items(i))
+                If z > 0 Then
+                    mvars(z).ajudval = p1b_values(i) & ""
+                    Build_match_one(mvars, z, True, True)
+                    If skip_patterns.Contains(items(i)) Then FireVariableRules(mvars, skip_patterns, items(i), True, 3, False, False, items(i), "")
+                End If
+            End If
+        Next
+        Build_match_all(mvars, True, True)
+        RefreshList()
+        RefreshScores(True, False)
+    End Sub
+
+    Private Function ItemPositionOf(ByVal location As String) As Integer
+        Dim z As Integer
+        For z = 1 To mvars.Count
+            If UCase(Trim(mvars(z).location)) = location Then Return z
+        Next
+        Return 0
+    End Function
+
     Private Sub lvw_items_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvw_items.DoubleClick
         ReviewSelectedItem()
     End Sub
@@ -381,8 +416,20 @@ Public Class frmreview
     End Sub
 
     Private Sub btn_explainadl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explainadl.Click, mnu_explainadl.Click
-        ' Issue 9 ("Explain ADL"): opens reviewexplainadl_cyvatra / _swb / _cyvatra30 with
-        ' asmt_string, review_string, adl_orig and adl_review.
+        Dim frm As Object
+        If Is30Type() Then
+            frm = New reviewexplainadl_cyvatra30
+        ElseIf pubtype = "SWB" Then
+            frm = New reviewexplainadl_swb
+        Else
+            frm = New reviewexplainadl_cyvatra
+        End If
+        frm.pubtype = pubtype
+        frm.pubassessment_string_original = asmt_string
+        frm.pubassessment_string_review = review_string
+        frm.pubfiqc_original_adl = adl_orig
+        frm.pubfiqc_review_adl = adl_review
+        frm.ShowDialog()
     End Sub
 
     Private Sub mnu_report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_report.Click

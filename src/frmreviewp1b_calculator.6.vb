@@ -348,7 +348,9 @@ Partial Public Class frmreviewp1b_calculator
         ' Appending "" turns a Nothing text into an empty string, so a cleared or untouched box
         ' passes. IsNumeric also accepts decimal and exponent forms, so "2.5" and "1e3" get past
         ' this check and are left to the range check below.
-        If loctime & "" <> "" And Not IsNumeric(loctime & "") Then
+        ' "N/A" marks the disabled boxes of items outside the item set; Mono validates those too
+        ' when the form closes, so the mark passes here.
+        If loctime & "" <> "" And loctime & "" <> "N/A" And Not IsNumeric(loctime & "") Then
             ' The message is shown before returning False, so it appears again on each rejected
             ' attempt to leave the box.
             FuMsg("Must be a number.")

@@ -1,26 +1,28 @@
 Public Class P1bCalculatorTests
 
-    ' The review items the calculator reads: the reference date (AA8a, A3a) and the ten P1B items.
-    Private Shared Function Items() As Collection
+    ' The review items the calculator reads: reason and reference date, and the P1B (38B) items.
+    Private Shared Function Items(ByVal thetype As String) As Collection
         Dim m As New Collection
-        For Each loc As String In {"AA8a", "A3a", "P1BAA", "P1BAB", "P1BBA", "P1BBB", "P1BCA", "P1BCB", "P1BDA", "P1BDB", "P1BEA", "P1BEB"}
+        Dim locs() As String = {"AA8a", "A3a", "P1BAA", "P1BAB", "P1BBA", "P1BBB", "P1BCA", "P1BCB", "P1BDA", "P1BDB", "P1BEA", "P1BEB"}
+        If thetype = "SWB" Then locs = {"11a", "10a", "38BAA", "38BAB", "38BBA", "38BBB", "38BCA", "38BCB", "38BDA", "38BDB"}
+        For Each loc As String In locs
             Dim v As New clsVars
             v.location = loc
             v.include_var_base = True
             m.Add(v, UCase(loc))
         Next
-        m("AA8A").origval = "01"
-        m("A3A").origval = "20200115"
+        m(1).origval = "00"
+        m(2).origval = "20200115"
         Return m
     End Function
 
-    Private Shared Function RunCalculator(ByVal opt As String, ByVal minutes As Dictionary(Of String, String)) As frmreviewp1b_calculator
+    Private Shared Function RunCalculator(ByVal thetype As String, ByVal opt As String, ByVal minutes As Dictionary(Of String, String)) As frmreviewp1b_calculator
         pubFontSize = 10
         Dim detail(6, 4) As String, group(6, 2) As String, values(9) As String
         Dim f As New frmreviewp1b_calculator
-        f.pubtype = "CYVATRA" : f.puboption = opt : f.publocation = "P1BAA"
+        f.pubtype = thetype : f.puboption = opt : f.publocation = If(thetype = "SWB", "38BAA", "P1BAA")
         f.pubp1b_detail_arr = detail : f.pubp1b_group_detail_arr = group : f.pubp1b_values = values
-        f.pubmvars = Items()
+        f.pubmvars = Items(thetype)
         Using answers As New ModalAnswers()
             f.Show()
             For Each kv In minutes
@@ -34,7 +36,7 @@ Public Class P1bCalculatorTests
 
     <Fact>
     Public Sub Ok_returns_days_of_15_minutes_and_total_minutes_per_discipline()
-        Dim f = RunCalculator("1", New Dictionary(Of String, String) From {
+        Dim f = RunCalculator("CYVATRA", "1", New Dictionary(Of String, String) From {
             {"txt_sp1", "20"}, {"txt_sp2", "10"}, {"txt_sp7", "30"}, {"txt_ph3", "45"}, {"txt_psy6", "15"}})
         Assert.Equal("01/09/2020", f.lbl_dt1.Text)
         Assert.False(f.pubcancel)
@@ -45,13 +47,15 @@ Public Class P1bCalculatorTests
     End Sub
 
     <Fact>
-    Public Sub Group_minutes_over_a_quarter_of_the_total_are_capped()
+    Public Sub Group_minutes_over_a_quarter_of_the_total_are_capped_and_na_boxes_let_the_form_close()
         ' Option "3" = all items with group therapy: 60 individual + 30 group minutes count as 80.
-        Dim f = RunCalculator("3", New Dictionary(Of String, String) From {
+        ' A swing bed has no fifth item, so its Psychological boxes hold "N/A".
+        Dim f = RunCalculator("SWB", "3", New Dictionary(Of String, String) From {
             {"txt_oc1", "5"}, {"txt_goc1", "10"}, {"txt_oc2", "55"}, {"txt_goc2", "20"}})
         Assert.Equal("2", f.pubp1b_values(2))
         Assert.Equal("80", f.pubp1b_values(3))
         Assert.Equal("20", f.pubp1b_group_detail_arr(1, 1))
+        Assert.False(f.Visible)
     End Sub
 
 End Class

@@ -131,7 +131,82 @@ Public Class frmmain
     End Sub
 
     Public Sub AssessmentReport()
-        ' Issue "Reports".
+        ' Issue "Reports": the report of the selected assessment, as the file type chosen.
+        Dim chooser As frmreporttype
+        Dim filetype As String
+        Dim assessment_id, thetype, version, assessment, status, resident As String
+        Dim hic, name, dob, ard, htmfilename As String
+        Dim screens As String = "", screenset As String = "", aa8a As String = "", aa8b As String = ""
+        Dim rectype As String = "", mdstandu As String = "", mdsfacop As String = "", assessment_string As String = ""
+        Dim rural_urban_flag As String = "", qid As String = "", speakstring As String = ""
+        Dim rugsfilter, add_record As Boolean
+        Dim dictConn, dictTable As String
+        Dim mvars As New Collection
+        Dim mvars_export As New Collection
+        Dim row As ListViewItem
+
+        If lvwassessments.SelectedIndices.Count = 0 Or listresidents.SelectedIndex < 0 Then
+            FuMsg("Select an assessment for the report.")
+            Exit Sub
+        End If
+        chooser = New frmreporttype
+        chooser.pubhelpid = IDH_assessmentreport
+        chooser.Text = "Assessment Report"
+        chooser.ShowDialog()
+        filetype = chooser.pubfiletype
+        chooser = Nothing
+        If filetype = "" Then Exit Sub
+
+        ' The assessment row holds type, version, title, date and status; the resident line holds
+        ' "n Last Name=…,   First Name=…,   HIC=…,   DOB=…".
+        row = lvwassessments.Items(lvwassessments.SelectedIndices(0))
+        assessment_id = listassessid.Items(lvwassessments.SelectedIndices(0))
+        thetype = row.SubItems(1).Text
+        version = row.SubItems(2).Text
+        assessment = row.SubItems(3).Text
+        status = row.SubItems(5).Text
+        resident = listresidents.Text
+        name = Trim(Mid(resident, InStr(resident, "Last Name=") + 10, InStr(resident, ",   First Name=") - InStr(resident, "Last Name=") - 10))
+        hic = Trim(Mid(resident, InStr(resident, ",   HIC=") + 8, InStr(resident, ",   DOB=") - InStr(resident, ",   HIC=") - 8))
+        dob = Trim(Mid(resident, InStr(resident, ",   DOB=") + 8))
+
+        If Get_Assessment_default_items(thetype, assessment_id, screens, screenset, aa8a, aa8b, rectype, mdstandu, mdsfacop, assessment_string, rural_urban_flag, rugsfilter, qid, add_record, False, True) = False Then
+            Exit Sub
+        End If
+        If thetype = "SWB" Then
+            dictConn = SWBDictConn
+        Else
+            dictConn = CYVATRADictConn
+        End If
+        Select Case thetype
+            Case "CYVATRA" : dictTable = CYVATRADictTable
+            Case "SWB" : dictTable = SWBDictTable
+            Case "CYVATRA30_1", "SWB30_1" : dictTable = CYVATRADictTable30_1_02_1
+            Case "CYVATRA30_2", "SWB30_2" : dictTable = CYVATRADictTable30_1_10_1
+            Case "CYVATRA30_3", "SWB30_3" : dictTable = CYVATRADictTable30_1_13_1
+            Case "CYVATRA30_4", "SWB30_4" : dictTable = CYVATRADictTable30_1_14_0
+            Case "CYVATRA30_5", "SWB30_5" : dictTable = CYVATRADictTable30_1_15_0
+            Case "CYVATRA30_6", "SWB30_6" : dictTable = CYVATRADictTable30_1_16_0
+            Case "CYVATRA30_7", "SWB30_7" : dictTable = CYVATRADictTable30_2_01_0
+            Case "CYVATRA30_8", "SWB30_8" : dictTable = CYVATRADictTable30_2_02_0
+            Case "CYVATRA30_9", "SWB30_9" : dictTable = CYVATRADictTable30_3_00_0
+            Case Else : dictTable = CYVATRADictTable30
+        End Select
+        If Load_Dictionary_Vars(thetype, mvars, dictConn, dictTable, mvars_export, screenset, False, rectype) = False Then
+            FuMsg("Cannot read the item dictionary for " & thetype & ".")
+            Exit Sub
+        End If
+        If Load_Assessment_Data_to_collection(thetype, assessment_string, mvars) = False Then Exit Sub
+        ard = Get_ARD_Review(thetype, mvars)
+        If Load_Report_Assess_Collection("", thetype, dictConn, mvars) = False Then Exit Sub
+
+        ' For htm the page is written first and then copied under the report's name.
+        htmfilename = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "CYVATRA QC Assessment Report.htm")
+        If filetype = "htm" Then
+            save_text_file(htmfilename, RunAssessmentReport_HTML(thetype, version, assessment, status, hic, name, mvars, speakstring))
+        End If
+        RunAssessmentReport(thetype, version, assessment, status, hic, name, mvars, aa8a, aa8b, dob, ard, filetype, htmfilename, rectype)
+        If filetype = "htm" And System.IO.File.Exists(htmfilename) Then System.IO.File.Delete(htmfilename)
     End Sub
 
     ' ---- Options ----

@@ -94,6 +94,7 @@ Partial Class frmreporttype
         'btnOK
         '
         Me.btnOK.AutoSize = True
+        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Location = New System.Drawing.Point(60, 172)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)

@@ -40,8 +40,12 @@ Public Class frmreporttype
         CenterForm(Me)
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        If opt_pdf.Checked Then
+    ''' <summary>OK (or Enter) closes with DialogResult OK and the checked type; Cancel, Esc or the
+    ''' title-bar close leave pubfiletype "".</summary>
+    Private Sub frmreporttype_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If Me.DialogResult <> DialogResult.OK Then
+            pubfiletype = ""
+        ElseIf opt_pdf.Checked Then
             pubfiletype = "pdf"
         ElseIf opt_xls.Checked Then
             pubfiletype = "xls"
@@ -54,11 +58,5 @@ Public Class frmreporttype
         Else
             pubfiletype = "print"
         End If
-        Close()
-    End Sub
-
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        pubfiletype = ""
-        Close()
     End Sub
 End Class

@@ -135,6 +135,12 @@ Public Class frmmain
         frm.pubtype = lvwassessments.Items(index).SubItems(1).Text
         frm.pubtitle = lvwassessments.Items(index).SubItems(2).Text & " " & lvwassessments.Items(index).SubItems(3).Text & " " & lvwassessments.Items(index).SubItems(4).Text
         frm.pubard = lvwassessments.Items(index).SubItems(4).Text
+        frm.pubversion = lvwassessments.Items(index).SubItems(2).Text
+        frm.pubassessment = lvwassessments.Items(index).SubItems(3).Text
+        frm.pubstatus = lvwassessments.Items(index).SubItems(5).Text
+        frm.pubname = ResidentValue("Last Name")
+        frm.pubhic = ResidentValue("HIC")
+        frm.pubdob = ResidentValue("DOB")
         If frm.OpenReview() Then
             frm.ShowDialog()
         End If
@@ -152,7 +158,7 @@ Public Class frmmain
         ' Issue "Reports": the report of the selected assessment, as the file type chosen.
         Dim chooser As frmreporttype
         Dim filetype As String
-        Dim assessment_id, thetype, version, assessment, status, resident As String
+        Dim assessment_id, thetype, version, assessment, status As String
         Dim hic, name, dob, ard, htmfilename As String
         Dim screens As String = "", screenset As String = "", aa8a As String = "", aa8b As String = ""
         Dim rectype As String = "", mdstandu As String = "", mdsfacop As String = "", assessment_string As String = ""
@@ -175,18 +181,16 @@ Public Class frmmain
         chooser = Nothing
         If filetype = "" Then Exit Sub
 
-        ' The assessment row holds type, version, title, date and status; the resident line holds
-        ' "n Last Name=…,   First Name=…,   HIC=…,   DOB=…".
+        ' The assessment row holds type, version, title, date and status.
         row = lvwassessments.Items(lvwassessments.SelectedIndices(0))
         assessment_id = listassessid.Items(lvwassessments.SelectedIndices(0))
         thetype = row.SubItems(1).Text
         version = row.SubItems(2).Text
         assessment = row.SubItems(3).Text
         status = row.SubItems(5).Text
-        resident = listresidents.Text
-        name = Trim(Mid(resident, InStr(resident, "Last Name=") + 10, InStr(resident, ",   First Name=") - InStr(resident, "Last Name=") - 10))
-        hic = Trim(Mid(resident, InStr(resident, ",   HIC=") + 8, InStr(resident, ",   DOB=") - InStr(resident, ",   HIC=") - 8))
-        dob = Trim(Mid(resident, InStr(resident, ",   DOB=") + 8))
+        name = ResidentValue("Last Name")
+        hic = ResidentValue("HIC")
+        dob = ResidentValue("DOB")
 
         If Get_Assessment_default_items(thetype, assessment_id, screens, screenset, aa8a, aa8b, rectype, mdstandu, mdsfacop, assessment_string, rural_urban_flag, rugsfilter, qid, add_record, False, True) = False Then
             Exit Sub
@@ -226,6 +230,16 @@ Public Class frmmain
         RunAssessmentReport(thetype, version, assessment, status, hic, name, mvars, aa8a, aa8b, dob, ard, filetype, htmfilename, rectype)
         If filetype = "htm" And System.IO.File.Exists(htmfilename) Then System.IO.File.Delete(htmfilename)
     End Sub
+
+    ''' <summary>
+    ''' A value of the selected resident line "n Last Name=…,   First Name=…,   HIC=…,   DOB=…"
+    ''' (LoadResidentsData), e.g. ResidentValue("HIC").
+    ''' </summary>
+    Private Function ResidentValue(ByVal label As String) As String
+        Dim resident As String = listresidents.Text & ",   "
+        Dim start As Integer = InStr(resident, label & "=") + Len(label) + 1
+        Return Trim(Mid(resident, start, InStr(start, resident, ",   ") - start))
+    End Function
 
     ' ---- Options ----
 

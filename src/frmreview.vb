@@ -11,6 +11,13 @@ Public Class frmreview
     Public pubtype As String
     Public pubard As String
     Public pubtitle As String
+    ' For the review report: the assessment row and the resident as the main window shows them.
+    Public pubversion As String
+    Public pubassessment As String
+    Public pubstatus As String
+    Public pubhic As String
+    Public pubname As String
+    Public pubdob As String
 
     ' The assessment (ASSESSMENT row, through Get_Assessment_default_items).
     Private dictConn As String
@@ -383,8 +390,41 @@ Public Class frmreview
         ' asmt_string, review_string, adl_orig and adl_review.
     End Sub
 
+    ''' <summary>
+    ''' The report of this review, as the file type chosen, with the scores the window shows.
+    ''' </summary>
     Private Sub mnu_report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_report.Click
-        ' Issue 10 (review report): Load_Report_Review_Collection and the report of this review.
+        Dim chooser As New frmreporttype
+        Dim filetype As String
+        Dim htmfilename As String
+        Dim speakstring As String = ""
+        Dim original_pdpm, review_pdpm, original_rug, review_rug, facility_state_rug, original_adl, review_adl, matchscore As String
+
+        chooser.pubhelpid = IDH_reviewreport
+        chooser.Text = "Review Report"
+        chooser.ShowDialog()
+        filetype = chooser.pubfiletype
+        chooser = Nothing
+        If filetype = "" Then Exit Sub
+        If Not Load_Report_Review_Collection(filterid, pubtype, dictConn, mvars, reason_collection) Then Exit Sub
+        ' The rows of LoadReviewScoresData: PDPM, RUG, facility RUG, state RUG, ADL, match score.
+        With lvw_scores
+            original_pdpm = .Items(0).SubItems(2).Text
+            review_pdpm = .Items(0).SubItems(3).Text
+            original_rug = .Items(1).SubItems(2).Text
+            review_rug = .Items(1).SubItems(3).Text
+            facility_state_rug = .Items(2).SubItems(2).Text & "/" & .Items(3).SubItems(2).Text
+            original_adl = .Items(4).SubItems(2).Text
+            review_adl = .Items(4).SubItems(3).Text
+            matchscore = .Items(5).SubItems(3).Text
+        End With
+        ' For htm the page is written first and then copied under the report's name.
+        htmfilename = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "CYVATRA QC Review Report.htm")
+        If filetype = "htm" Then
+            save_text_file(htmfilename, RunReviewReport_HTML(pubtype, pubversion, pubassessment, pubstatus, pubhic, pubname, mvars, speakstring, original_pdpm, review_pdpm, original_rug, review_rug, facility_state_rug, original_adl, review_adl, matchscore))
+        End If
+        RunReviewReport(pubtype, pubversion, pubassessment, pubstatus, pubhic, pubname, mvars, aa8a, aa8b, pubdob, Get_ARD_Review(pubtype, mvars), filetype, htmfilename, original_rug, review_rug, facility_state_rug, original_adl, review_adl, matchscore, rectype)
+        If filetype = "htm" And System.IO.File.Exists(htmfilename) Then System.IO.File.Delete(htmfilename)
     End Sub
 
     ''' <summary>

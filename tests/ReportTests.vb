@@ -48,7 +48,8 @@ Public Class ReportTests
             review.pubdob = "01/01/1940"
             Assert.True(review.OpenReview())
             review.Show()
-            review.ApplyItemReview(13, "2", "2", "chart says 2")
+            ' Row 6 of the item list is G0110A1: reviewed as 2 (Limited assistance), reason 2 (Coding error).
+            review.ApplyItemReview(6, "2", "2", "chart says 2")
             review.mnu_report.PerformClick()
         End Using
         Dim lines() As String = File.ReadAllLines(folder & "Review for DOE, DOB 01-01-1940, Subset Code NC, Reference Date 01-15-2020.pdf")

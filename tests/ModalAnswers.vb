@@ -1,17 +1,18 @@
 ' Test helper: answers the modal messages a test reaches. Each modal form that opens while it is
 ' in use gets the next reply in turn (OK when none is left), and the text it showed is kept in Seen.
+' A reply is a DialogResult, or an Action(Of Form) that answers the form itself.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public NotInheritable Class ModalAnswers
     Implements IDisposable
 
     Private ReadOnly seenlist As New List(Of String)
-    Private ReadOnly replies As Queue(Of DialogResult)
+    Private ReadOnly replies As Queue(Of Object)
     Private ReadOnly answered As New HashSet(Of Form)
     Private ReadOnly poller As Threading.Timer
 
-    Public Sub New(ByVal ParamArray answers() As DialogResult)
-        replies = New Queue(Of DialogResult)(answers)
+    Public Sub New(ByVal ParamArray answers() As Object)
+        replies = New Queue(Of Object)(answers)
         poller = New Threading.Timer(AddressOf Poll, Nothing, 100, 100)
     End Sub
 
@@ -35,7 +36,7 @@ Public NotInheritable Class ModalAnswers
                 If Not f.Modal OrElse Not f.Visible OrElse answered.Contains(f) Then Continue For
                 answered.Add(f)
             End SyncLock
-            Dim reply As DialogResult = DialogResult.OK
+            Dim reply As Object = DialogResult.OK
             SyncLock replies
                 If replies.Count > 0 Then reply = replies.Dequeue()
             End SyncLock
@@ -44,7 +45,11 @@ Public NotInheritable Class ModalAnswers
                                                      SyncLock seenlist
                                                          seenlist.Add(AllText(target))
                                                      End SyncLock
-                                                     target.DialogResult = reply
+                                                     If TypeOf reply Is Action(Of Form) Then
+                                                         CType(reply, Action(Of Form))(target)
+                                                     Else
+                                                         target.DialogResult = CType(reply, DialogResult)
+                                                     End If
                                                  End Sub))
         Next
     End Sub

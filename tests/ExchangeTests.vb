@@ -13,7 +13,7 @@ Public Class ExchangeTests
         Return s
     End Function
 
-    Private Shared Function Import(ByVal file As String, ByVal ParamArray replies() As DialogResult) As List(Of String)
+    Private Shared Function Import(ByVal file As String, ByVal ParamArray replies() As Object) As List(Of String)
         Using answers As New ModalAnswers(replies)
             Assert.True(import_exchange_file(file, "", ""))
             Return answers.Seen

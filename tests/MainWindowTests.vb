@@ -201,4 +201,25 @@ Public Class MainWindowTests
         Assert.Contains("This is a test of the CYVATRA QC voice.", out.ToString())
     End Sub
 
+    <Fact>
+    Public Sub Help_without_its_files_names_the_missing_file_and_reads_it_out_for_a_screen_reader()
+        TestDb.Fresh()
+        publicHelpFileName = pubapppath & pubhelpfile
+        Dim f As frmmain = OpenMain()
+        Try
+            Using answers As New ModalAnswers()
+                f.mnucontents.PerformClick()
+                f.mnuraimanual.PerformClick()
+                UsingSAPI = True
+                f.mnucontents.PerformClick()
+                Assert.Equal(3, answers.Seen.Count)
+                Assert.Contains("The help file, " & publicHelpFileName & ", could not be found.", answers.Seen(0))
+                Assert.Contains("The General Help File is located at:" & pubapppath & pubhelpfile, answers.Seen(2))
+            End Using
+        Finally
+            UsingSAPI = False
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -42,9 +42,9 @@ Public Class ReviewTests
     End Sub
 
     <Theory>
-    <InlineData("A30", "CYVATRA30_9", "A0310A")>
-    <InlineData("A2X", "CYVATRA", "G1AA")>
-    Public Sub Opens_to_the_default_item_list(ByVal id As String, ByVal thetype As String, ByVal location As String)
+    <InlineData("A30", "CYVATRA30_9", "A0310A", "RugIV.dll")>
+    <InlineData("A2X", "CYVATRA", "G1AA", "Rug520.dll")>
+    Public Sub Opens_to_the_default_item_list(ByVal id As String, ByVal thetype As String, ByVal location As String, ByVal grouper As String)
         Using answers As New ModalAnswers()
             Using frm As frmreview = NewReview(id, thetype)
                 Assert.True(frm.OpenReview())
@@ -53,6 +53,8 @@ Public Class ReviewTests
                 Assert.Equal("Match Score", frm.lvw_scores.Items(5).SubItems(1).Text)
                 Assert.Equal("!", Get_Single_value("select isinuse from assessment where fu_asmt_id='" & id & "'", QCDataConn))
             End Using
+            ' The scores run the RUG grouper up to its DLL call, which is not to be had here.
+            Assert.Contains(answers.Seen, Function(m) m.Contains("Could not do RUGS: " & grouper))
         End Using
     End Sub
 

@@ -224,7 +224,6 @@ Public Class frmmain
     End Sub
 
     Public Sub ReviewSelectedAssessment()
-        ' Issue "Review an assessment".
         Dim index As Integer
         Dim assessment_id As String
         If lvwassessments.SelectedIndices.Count = 0 Then
@@ -241,9 +240,7 @@ Public Class frmmain
         frm.pubversion = lvwassessments.Items(index).SubItems(2).Text
         frm.pubassessment = lvwassessments.Items(index).SubItems(3).Text
         frm.pubstatus = lvwassessments.Items(index).SubItems(5).Text
-        frm.pubname = ResidentValue("Last Name")
-        frm.pubhic = ResidentValue("HIC")
-        frm.pubdob = ResidentValue("DOB")
+        ParseResidentLine(listresidents, frm.pubname, "", frm.pubhic, frm.pubdob)
         If frm.OpenReview() Then
             frm.ShowDialog()
         End If
@@ -291,32 +288,12 @@ Public Class frmmain
         version = row.SubItems(2).Text
         assessment = row.SubItems(3).Text
         status = row.SubItems(5).Text
-        name = ResidentValue("Last Name")
-        hic = ResidentValue("HIC")
-        dob = ResidentValue("DOB")
+        ParseResidentLine(listresidents, name, "", hic, dob)
 
         If Get_Assessment_default_items(thetype, assessment_id, screens, screenset, aa8a, aa8b, rectype, mdstandu, mdsfacop, assessment_string, rural_urban_flag, rugsfilter, qid, add_record, False, True) = False Then
             Exit Sub
         End If
-        If thetype = "SWB" Then
-            dictConn = SWBDictConn
-        Else
-            dictConn = CYVATRADictConn
-        End If
-        Select Case thetype
-            Case "CYVATRA" : dictTable = CYVATRADictTable
-            Case "SWB" : dictTable = SWBDictTable
-            Case "CYVATRA30_1", "SWB30_1" : dictTable = CYVATRADictTable30_1_02_1
-            Case "CYVATRA30_2", "SWB30_2" : dictTable = CYVATRADictTable30_1_10_1
-            Case "CYVATRA30_3", "SWB30_3" : dictTable = CYVATRADictTable30_1_13_1
-            Case "CYVATRA30_4", "SWB30_4" : dictTable = CYVATRADictTable30_1_14_0
-            Case "CYVATRA30_5", "SWB30_5" : dictTable = CYVATRADictTable30_1_15_0
-            Case "CYVATRA30_6", "SWB30_6" : dictTable = CYVATRADictTable30_1_16_0
-            Case "CYVATRA30_7", "SWB30_7" : dictTable = CYVATRADictTable30_2_01_0
-            Case "CYVATRA30_8", "SWB30_8" : dictTable = CYVATRADictTable30_2_02_0
-            Case "CYVATRA30_9", "SWB30_9" : dictTable = CYVATRADictTable30_3_00_0
-            Case Else : dictTable = CYVATRADictTable30
-        End Select
+        frmreview.GetDictionary(thetype, dictConn, dictTable)
         If Load_Dictionary_Vars(thetype, mvars, dictConn, dictTable, mvars_export, screenset, False, rectype) = False Then
             FuMsg("Cannot read the item dictionary for " & thetype & ".")
             Exit Sub
@@ -333,16 +310,6 @@ Public Class frmmain
         RunAssessmentReport(thetype, version, assessment, status, hic, name, mvars, aa8a, aa8b, dob, ard, filetype, htmfilename, rectype)
         If filetype = "htm" And System.IO.File.Exists(htmfilename) Then System.IO.File.Delete(htmfilename)
     End Sub
-
-    ''' <summary>
-    ''' A value of the selected resident line "n Last Name=…,   First Name=…,   HIC=…,   DOB=…"
-    ''' (LoadResidentsData), e.g. ResidentValue("HIC").
-    ''' </summary>
-    Private Function ResidentValue(ByVal label As String) As String
-        Dim resident As String = listresidents.Text & ",   "
-        Dim start As Integer = InStr(resident, label & "=") + Len(label) + 1
-        Return Trim(Mid(resident, start, InStr(start, resident, ",   ") - start))
-    End Function
 
     ' ---- Options ----
 

@@ -112,6 +112,29 @@ Public Class frmreview
         End If
     End Sub
 
+    ''' <summary>The dictionary connection and item table of an assessment type.</summary>
+    Public Shared Sub GetDictionary(ByVal thetype As String, ByRef dictConn As String, ByRef dictTable As String)
+        If thetype = "SWB" Then
+            dictConn = SWBDictConn
+        Else
+            dictConn = CYVATRADictConn
+        End If
+        Select Case thetype
+            Case "CYVATRA" : dictTable = CYVATRADictTable
+            Case "SWB" : dictTable = SWBDictTable
+            Case "CYVATRA30_1", "SWB30_1" : dictTable = CYVATRADictTable30_1_02_1
+            Case "CYVATRA30_2", "SWB30_2" : dictTable = CYVATRADictTable30_1_10_1
+            Case "CYVATRA30_3", "SWB30_3" : dictTable = CYVATRADictTable30_1_13_1
+            Case "CYVATRA30_4", "SWB30_4" : dictTable = CYVATRADictTable30_1_14_0
+            Case "CYVATRA30_5", "SWB30_5" : dictTable = CYVATRADictTable30_1_15_0
+            Case "CYVATRA30_6", "SWB30_6" : dictTable = CYVATRADictTable30_1_16_0
+            Case "CYVATRA30_7", "SWB30_7" : dictTable = CYVATRADictTable30_2_01_0
+            Case "CYVATRA30_8", "SWB30_8" : dictTable = CYVATRADictTable30_2_02_0
+            Case "CYVATRA30_9", "SWB30_9" : dictTable = CYVATRADictTable30_3_00_0
+            Case Else : dictTable = CYVATRADictTable30
+        End Select
+    End Sub
+
     ''' <summary>
     ''' Loads dictionary, record, reasons, saved review, calculator cells and skip rules into the
     ''' collections, then fills the filter box, the item list and the scores.
@@ -125,25 +148,7 @@ Public Class frmreview
         Try
             clock_start = Now
 
-            If pubtype = "SWB" Then
-                dictConn = SWBDictConn
-            Else
-                dictConn = CYVATRADictConn
-            End If
-            Select Case pubtype
-                Case "CYVATRA" : dictTable = CYVATRADictTable
-                Case "SWB" : dictTable = SWBDictTable
-                Case "CYVATRA30_1", "SWB30_1" : dictTable = CYVATRADictTable30_1_02_1
-                Case "CYVATRA30_2", "SWB30_2" : dictTable = CYVATRADictTable30_1_10_1
-                Case "CYVATRA30_3", "SWB30_3" : dictTable = CYVATRADictTable30_1_13_1
-                Case "CYVATRA30_4", "SWB30_4" : dictTable = CYVATRADictTable30_1_14_0
-                Case "CYVATRA30_5", "SWB30_5" : dictTable = CYVATRADictTable30_1_15_0
-                Case "CYVATRA30_6", "SWB30_6" : dictTable = CYVATRADictTable30_1_16_0
-                Case "CYVATRA30_7", "SWB30_7" : dictTable = CYVATRADictTable30_2_01_0
-                Case "CYVATRA30_8", "SWB30_8" : dictTable = CYVATRADictTable30_2_02_0
-                Case "CYVATRA30_9", "SWB30_9" : dictTable = CYVATRADictTable30_3_00_0
-                Case Else : dictTable = CYVATRADictTable30
-            End Select
+            GetDictionary(pubtype, dictConn, dictTable)
 
             mvars = New Collection
             mvars_export = New Collection

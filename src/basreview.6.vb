@@ -213,7 +213,7 @@ Partial Module basreview
 				End If
 			Else
 				If incfr Then
-					typ_selection = "D"
+					form_selection = "D"
 				End If
 			End If
 		End If

@@ -79,4 +79,20 @@ Public Class ReviewTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub A_filter_of_items_and_a_section_shows_both()
+        Dim id As String = ""
+        Assert.True(Add_Update_Filter(True, "T30", "Items and G", "INCLUDE;G;", "INCLUDE;4;", "CYVATRA30", id))
+        Using answers As New ModalAnswers()
+            Using frm As frmreview = NewReview("A30", "CYVATRA30_9")
+                Assert.True(frm.OpenReview())
+                frm.cbo_filter.SelectedItem = frm.cbo_filter.Items.Cast(Of clsItems)().First(Function(i) i.ItemIDNumber = CLng(id))
+                Dim shown As String() = frm.lvw_items.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text.Split("."c)(0)).ToArray()
+                Assert.Contains("A0310A", shown)
+                Assert.Contains("G0110A1", shown)
+                Assert.DoesNotContain("K0200A", shown)
+            End Using
+        End Using
+    End Sub
+
 End Class

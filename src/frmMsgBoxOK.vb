@@ -30,6 +30,8 @@ Public Class frmMsgBoxOK
             lbl_message.AutoSize = False
             lbl_message.Width = GetMaxWidth(pubtext)
             AutoSizeHeight(lbl_message)
+            ' Room below the last line, where an underscore is drawn.
+            lbl_message.Height += lbl_message.Font.Height \ 4
         End If
         lbl_message.AccessibleName = pubtext
         btnOK.Top = lbl_message.Bottom + pubvertical_separation

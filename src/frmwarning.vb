@@ -44,6 +44,8 @@ Public Class frmwarning
             lbl_message.AutoSize = False
             lbl_message.Width = GetMaxWidth(pubtext)
             AutoSizeHeight(lbl_message)
+            ' Room below the last line, where an underscore is drawn.
+            lbl_message.Height += lbl_message.Font.Height \ 4
         End If
         lbl_message.AccessibleName = pubtext
         chk_ignore.Top = lbl_message.Bottom + pubvertical_separation

@@ -2,9 +2,6 @@
 ' not exist here. Only the members src/Transaction.vb calls. The work is done by SQLite through
 ' Mono.Data.Sqlite on the file named by "Data Source=" in the connection string; the few Jet SQL forms
 ' that SQLite reads differently are rewritten outside quoted literals. Errors are thrown, as Jet's are.
-Imports System.Data
-Imports System.Text.RegularExpressions
-Imports Mono.Data.Sqlite
 
 Namespace OleDb
 

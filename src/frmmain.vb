@@ -256,7 +256,6 @@ Public Class frmmain
 
     Public Sub AssessmentReport()
         ' Issue "Reports": the report of the selected assessment, as the file type chosen.
-        Dim chooser As frmreporttype
         Dim filetype As String
         Dim assessment_id, thetype, version, assessment, status As String
         Dim hic, name, dob, ard, htmfilename As String
@@ -273,12 +272,7 @@ Public Class frmmain
             FuMsg("Select an assessment for the report.")
             Exit Sub
         End If
-        chooser = New frmreporttype
-        chooser.pubhelpid = IDH_assessmentreport
-        chooser.Text = "Assessment Report"
-        chooser.ShowDialog()
-        filetype = chooser.pubfiletype
-        chooser = Nothing
+        filetype = frmreporttype.Choose("Assessment Report", IDH_assessmentreport)
         If filetype = "" Then Exit Sub
 
         ' The assessment row holds type, version, title, date and status.

@@ -8,6 +8,16 @@ Public Class frmreporttype
     Public pubhelpid As Integer
     Public pubfiletype As String = ""
 
+    ''' <summary>Shows the chooser with this caption and help topic; gives the type, or "".</summary>
+    Public Shared Function Choose(ByVal caption As String, ByVal helpid As Integer) As String
+        Using chooser As New frmreporttype
+            chooser.pubhelpid = helpid
+            chooser.Text = caption
+            chooser.ShowDialog()
+            Return chooser.pubfiletype
+        End Using
+    End Function
+
     Private Sub frmreporttype_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         GetGeneralHelp(Me.Handle.ToInt32, pubhelpid)
     End Sub

@@ -70,8 +70,14 @@ Public Class frmreview
 
     Private loading As Boolean
 
-    Private Function Is30Type() As Boolean
-        Return pubtype & "" Like "CYVATRA30*" Or pubtype & "" Like "SWB30*"
+    ''' <summary>True for the 3.0 types (CYVATRA30 and SWB30 with their versions).</summary>
+    Friend Shared Function Is30Type(ByVal thetype As String) As Boolean
+        Return thetype & "" Like "CYVATRA30*" Or thetype & "" Like "SWB30*"
+    End Function
+
+    ''' <summary>True for the 3.0 versions _5 to _9, which code ICD-10 (as LoadReviewICD9Data).</summary>
+    Friend Shared Function IsICD10Type(ByVal thetype As String) As Boolean
+        Return thetype & "" Like "*30_[5-9]"
     End Function
 
     ''' <summary>
@@ -163,7 +169,7 @@ Public Class frmreview
             If filterid = "" Then filterid = "-1"
 
             ' The separator must match the one Save_Review_XML writes.
-            If Is30Type() Then
+            If Is30Type(pubtype) Then
                 sep = Chr(9)
             Else
                 sep = "^"
@@ -214,7 +220,7 @@ Public Class frmreview
                 Do_RUGs(pubtype, rural_urban_flag, asmt_string, rug_orig, model_used, False, dictConn, adl_orig, details)
             End If
             Do_RUGs(pubtype, rural_urban_flag, review_string, rug_review, model_used, False, dictConn, adl_review, details)
-            If Is30Type() Then
+            If Is30Type(pubtype) Then
                 If original Then pdpm_orig = GetPDPM(asmt_string, False)
                 pdpm_review = GetPDPM(review_string, True)
             Else
@@ -429,7 +435,7 @@ Public Class frmreview
 
     Private Sub btn_explainadl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explainadl.Click, mnu_explainadl.Click
         Dim frm As Object
-        If Is30Type() Then
+        If Is30Type(pubtype) Then
             frm = New reviewexplainadl_cyvatra30
         ElseIf pubtype = "SWB" Then
             frm = New reviewexplainadl_swb
@@ -448,17 +454,12 @@ Public Class frmreview
     ''' The report of this review, as the file type chosen, with the scores the window shows.
     ''' </summary>
     Private Sub mnu_report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_report.Click
-        Dim chooser As New frmreporttype
         Dim filetype As String
         Dim htmfilename As String
         Dim speakstring As String = ""
         Dim original_pdpm, review_pdpm, original_rug, review_rug, facility_state_rug, original_adl, review_adl, matchscore As String
 
-        chooser.pubhelpid = IDH_reviewreport
-        chooser.Text = "Review Report"
-        chooser.ShowDialog()
-        filetype = chooser.pubfiletype
-        chooser = Nothing
+        filetype = frmreporttype.Choose("Review Report", IDH_reviewreport)
         If filetype = "" Then Exit Sub
         If Not Load_Report_Review_Collection(filterid, pubtype, dictConn, mvars, reason_collection) Then Exit Sub
         ' The rows of LoadReviewScoresData: PDPM, RUG, facility RUG, state RUG, ADL, match score.

@@ -22,7 +22,7 @@ Public Class frmreviewicd
             lbl_font = c.Font
             c.Font = New Font(lbl_font.Name, pubFontSize, FontStyle.Regular)
         Next
-        If pubtype & "" Like "*30_[5-9]" Then
+        If frmreview.IsICD10Type(pubtype) Then
             LoadReviewICD10Header(lvw_codes)
             Me.Text = "ICD-10 Code Lookup Window"
         Else

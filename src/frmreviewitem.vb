@@ -58,7 +58,7 @@ Public Class frmreviewitem
         haslookup = publookup IsNot Nothing AndAlso publookup.Count > 0
         ' 3.0 types list only their coded items (edit type 1); the lookups of numbers, dates, text
         ' and ICD codes hold only the special codes. 2.x items with a lookup are coded.
-        If Is30Type() Then
+        If frmreview.Is30Type(pubtype) Then
             coded = haslookup And pubedittype & "" = "1"
         Else
             coded = haslookup
@@ -125,15 +125,6 @@ Public Class frmreviewitem
         txt_notes.AccessibleName = lbl_notes.Text
         CenterForm(Me)
     End Sub
-
-    Private Function Is30Type() As Boolean
-        Return pubtype & "" Like "CYVATRA30*" Or pubtype & "" Like "SWB30*"
-    End Function
-
-    Private Function IsICD10() As Boolean
-        ' As LoadReviewICD9Data: versions _5 to _9 use ICD-10.
-        Return pubtype & "" Like "*30_[5-9]"
-    End Function
 
     Private Sub cbo_special_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_special.SelectionChangeCommitted
         If cbo_special.SelectedIndex >= 0 Then
@@ -218,7 +209,7 @@ Public Class frmreviewitem
                 End If
             Case "6"
                 v = UCase(Replace(Replace(v, ".", ""), "^", ""))
-                If IsICD10() Then
+                If frmreview.IsICD10Type(pubtype) Then
                     If Not Get_Valid_ICD10_Code(v) Then
                         FuMsg(v & " is not a valid ICD-10 code.")
                         Exit Function

@@ -24,7 +24,8 @@ Public Class frmreviewoptions
 
     Private Sub frmreviewoptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim maxtext As String = ""
-        Dim dictConn As String
+        Dim dictConn As String = ""
+        Dim dictTable As String = ""
         Dim lbl_font As Font
 
         ' Closing the window any other way than OK gives no choice.
@@ -40,16 +41,12 @@ Public Class frmreviewoptions
         End If
 
         ' The screen sets of the swing bed type are in its own dictionary.
-        If pubtype = "SWB" Then
-            dictConn = SWBDictConn
-        Else
-            dictConn = CYVATRADictConn
-        End If
+        frmreview.GetDictionary(pubtype, dictConn, dictTable)
 
         LoadReviewScreenSetsData(dictConn, lstscreensets, lstscreennames, lstscreennumbers, pubscreenset & "", pubtype, pubaa8a & "", pubaa8b & "", pubrectype & "", maxtext)
 
         ' The 3.0 types have one default set and no options.
-        If Is30Type() Then
+        If frmreview.Is30Type(pubtype) Then
             chk_t.Visible = False
             chk_facop.Visible = False
         ElseIf pubscreens IsNot Nothing Then
@@ -77,10 +74,6 @@ Public Class frmreviewoptions
         lstscreensets.AccessibleName = lbl_screensets.Text
         CenterForm(Me)
     End Sub
-
-    Private Function Is30Type() As Boolean
-        Return pubtype & "" Like "CYVATRA30*" Or pubtype & "" Like "SWB30*"
-    End Function
 
     Private Sub lstscreensets_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstscreensets.SelectedIndexChanged
         Dim mdstandu As String = ""

@@ -71,16 +71,16 @@ Partial Module basreview
                      thetype = "CYVATRA30_7" Or thetype = "SWB30_7" Or _
                      thetype = "CYVATRA30_8" Or thetype = "SWB30_8" Or _
                      thetype = "CYVATRA30_9" Or thetype = "SWB30_9" Then
-                    ' CYVATRA 3.0 types default to NONE/999. In review mode the function stops here
-                    ' and keeps the current choice; for discharge or tracking rectypes it stops with
-                    ' the default. Any other rectype goes on to the dialog, which can overwrite these
-                    ' values.
+                    ' CYVATRA 3.0 types default to NONE/999. In review mode, and for discharge or
+                    ' tracking rectypes, the function stops here. Any other rectype goes on to the
+                    ' dialog, which can overwrite these values.
+                    screenset = "NONE"
+                    screens = "999"
+
                     If in_review = True Then
                         FuMsg("No default options to set.")
                         Exit Function
                     Else
-                        screenset = "NONE"
-                        screens = "999"
                         If (rectype = "SPE") Or (rectype = "ND") Or (rectype = "NT") Or (rectype = "SD") Or (rectype = "ST") Then
                             Exit Function
                         End If

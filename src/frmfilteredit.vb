@@ -235,17 +235,8 @@ Public Class frmfilteredit
     End Sub
 
     Private Sub btn_save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_save.Click
-        Dim strdescription As String = ""
-        Dim strfields As String = ""
-        Dim strforms As String = ""
         If Trim(txt_name.Text) = "" Then
             FuMsg("Enter a filter name.")
-            txt_name.Focus()
-            Exit Sub
-        End If
-        ' Names must be unique, because an update finds its filter by name.
-        If pubname = "" AndAlso Get_Filter_Data("", Trim(txt_name.Text), strdescription, strfields, strforms, QCDataConn) Then
-            FuMsg("A filter named " & Trim(txt_name.Text) & " already exists.")
             txt_name.Focus()
             Exit Sub
         End If

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' The main window: residents, their assessments and the menus that reach every job. Main shows
+''' The main window: residents, their assessments and the menus of the program. Main shows
 ''' its default instance and clears the user's in-use mark after it closes, so it closes with Close.
 ''' </summary>
 Public Class frmmain
@@ -255,7 +255,7 @@ Public Class frmmain
     End Sub
 
     Public Sub AssessmentReport()
-        ' Issue "Reports": the report of the selected assessment, as the file type chosen.
+        ' The report of the selected assessment, as the file type chosen.
         Dim filetype As String
         Dim assessment_id, thetype, version, assessment, status As String
         Dim hic, name, dob, ard, htmfilename As String

@@ -30,8 +30,8 @@ Partial Public Class frmreviewp1b_calculator
     End Sub
 
     Private Sub txt_psy8_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_psy8.GotFocus
-        ' psy8, psy9, re8 and re9 pass True as the last argument, while the other fields pass
-        ' False. Keep that difference when copying or adding handlers.
+        ' The 8 and 9 fields of each row pass True as the last argument, while the other fields
+        ' pass False. Keep that difference when copying or adding handlers.
         Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
     End Sub
 

@@ -1,4 +1,4 @@
-' Exchange → Get From / Send To (issue 6): import_exchange_file and write_exchange_file on the
+' Exchange → Get From / Send To: import_exchange_file and write_exchange_file on the
 ' hand-made file data/exchange_sample.txt (one facility, one resident, a 3.0 and a 2.x assessment
 ' and a review of the 3.0 one).
 Public Class ExchangeTests

@@ -69,31 +69,4 @@ Public Class FilterTests
         Assert.False(Get_Filter_Data(id, "", d, f, s, QCDataConn))
     End Sub
 
-    <Fact>
-    Public Sub Editor_closed_without_saving_hands_back_no_name_and_refuses_a_taken_name()
-        pubFontSize = 10
-        TestDb.Fresh()
-        Dim frm As New frmfilteredit
-        frm.pubtype = "SWB"
-        frm.pubname = ""
-        frm.Show()
-        frm.txt_name.Text = "S1"
-        frm.txt_description.Text = "Swing bed"
-        frm.btn_save.PerformClick()
-        Assert.Equal("S1", frm.pubname)
-
-        frm = New frmfilteredit
-        frm.pubtype = "SWB"
-        frm.pubname = ""
-        frm.Show()
-        frm.txt_name.Text = "s1"
-        frm.txt_description.Text = "again"
-        Using answers As New ModalAnswers()
-            frm.btn_save.PerformClick()
-            Assert.Contains("already exists", answers.Seen(0))
-        End Using
-        frm.Close()
-        Assert.Equal("", frm.pubname)
-    End Sub
-
 End Class

@@ -1,4 +1,4 @@
-' The review window (issue "Review an assessment"): open to the item list, one item reviewed with
+' The review window: open to the item list, one item reviewed with
 ' a skip rule firing, save and reopen. The grouper DLLs are missing, so their messages are answered.
 Public Class ReviewTests
 

@@ -1,4 +1,4 @@
-' The start (J1, J2): Main as the program runs it, from its folders and the test-data staging
+' The start: Main as the program runs it, from its folders and the test-data staging
 ' through the banner and the logon to the main window, and the in-use mark it clears on exit.
 Public Class StartTests
 
@@ -39,6 +39,15 @@ Public Class StartTests
         For Each folder As String In {"exchange", "backup", "reports"}
             Assert.True(Directory.Exists(Path.Combine(app, folder)))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub A_failing_statement_returns_nothing_with_the_error_text()
+        TestDb.Fresh()
+        Assert.Null(OpenRecordset("select * from nosuchtable", QCDataConn))
+        Assert.Contains("nosuchtable", pubrecseterror)
+        Assert.False(TransactionExecute("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & pubapppath & "gone.mdb", "DELETE FROM USERS"))
+        Assert.NotEqual("", pubrecseterror)
     End Sub
 
 End Class

@@ -1,5 +1,5 @@
-' The main window (issues 4 and 5): logon check, the resident and assessment lists, and the File,
-' Administration and Options jobs run from the window's own menus on a fresh copy of the databases.
+' The main window: logon check, the resident and assessment lists, and the File,
+' Administration and Options menus of the window itself, on a fresh copy of the databases.
 Public Class MainWindowTests
 
     ' One resident (DOE, JOHN) with a 3.0 assessment (type code NC, version 1.17.2) and a 2.x one.
@@ -93,9 +93,11 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Delete_resident_removes_the_selected_resident()
+    Public Sub Delete_resident_removes_the_resident_with_its_assessments_and_review()
         TestDb.Fresh()
         SeedResident()
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO STAY_ASMT_XREF (fu_asmt_id, fu_mr_id) VALUES ('A30','S1')"))
+        Assert.True(TransactionExecute(QCDataConn, "INSERT INTO EXPORT (fu_asmt_id, STATUS) VALUES ('A30','C')"))
         Dim f As frmmain = OpenMain()
         Try
             Using answers As New ModalAnswers(DialogResult.Yes, DialogResult.Yes)
@@ -103,6 +105,7 @@ Public Class MainWindowTests
             End Using
             Assert.Equal(0, f.listresidents.Items.Count)
             Assert.Equal(0, Count("select * from patient") + Count("select * from stay"))
+            Assert.Equal(0, Count("select * from assessment") + Count("select * from export") + Count("select * from stay_asmt_xref"))
         Finally
             f.Dispose()
         End Try

@@ -88,6 +88,15 @@ CREATE TABLE EXPORT (
   COMPLETE_ON_FILTER      BOOLEAN NOT NULL DEFAULT 0,
   FILTER_ON_ALL_VARIABLES BOOLEAN NOT NULL DEFAULT 0
 );
+-- Deleting a resident deletes its assessments, and deleting an assessment deletes its review and its stay
+-- cross-reference, as the relationships of the Access database did.
+CREATE TRIGGER PATIENT_DELETE AFTER DELETE ON PATIENT BEGIN
+  DELETE FROM ASSESSMENT WHERE fu_patient_id = OLD.fu_patient_id;
+END;
+CREATE TRIGGER ASSESSMENT_DELETE AFTER DELETE ON ASSESSMENT BEGIN
+  DELETE FROM EXPORT WHERE fu_asmt_id = OLD.fu_asmt_id;
+  DELETE FROM STAY_ASMT_XREF WHERE fu_asmt_id = OLD.fu_asmt_id;
+END;
 -- User filter ids start above the dictionaries' system filter ids, which are looked up after them.
 INSERT INTO sqlite_sequence(name, seq) VALUES ('FILTERS', 100000);
 

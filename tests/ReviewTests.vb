@@ -97,4 +97,65 @@ Public Class ReviewTests
         End Using
     End Sub
 
+    ' The Default Item Set dialog answered as a user does: the first set offered, the therapy box as given.
+    Private Shared Function ItemSet(ByVal therapy As Boolean) As Action(Of Form)
+        Return Sub(f)
+                   Dim o As frmreviewoptions = CType(f, frmreviewoptions)
+                   o.chk_t.Checked = therapy
+                   o.btnOK.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function Listed(ByVal frm As frmreview) As String()
+        Return frm.lvw_items.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text.Split("."c)(0)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub A_quarterly_with_the_therapy_items_lists_them_and_options_takes_them_out_again()
+        Dim r As String = Get_Single_value("select asmt_string from assessment where fu_asmt_id='A2X'", QCDataConn)
+        Assert.True(TransactionExecute(QCDataConn, "UPDATE ASSESSMENT SET asmt_string='" & Put(r, 3, "Q") & "', screensetname='', screens='' WHERE fu_asmt_id='A2X'"))
+        Using frm As frmreview = NewReview("A2X", "CYVATRA")
+            Using answers As New ModalAnswers(ItemSet(True))
+                Assert.True(frm.OpenReview())
+            End Using
+            Assert.Equal("QUART1X", Get_Single_value("select screensetname from assessment where fu_asmt_id='A2X'", QCDataConn))
+            Assert.Contains("K6A", Listed(frm))
+            Assert.Contains("P1BAA", Listed(frm))
+            Assert.Contains("P1BEB", Listed(frm))
+            frm.Show()
+            Using answers As New ModalAnswers(ItemSet(False))
+                frm.btn_options.PerformClick()
+            End Using
+            Assert.Equal("QUARTER1", Get_Single_value("select screensetname from assessment where fu_asmt_id='A2X'", QCDataConn))
+            Assert.Contains("K6A", Listed(frm))
+            Assert.DoesNotContain("P1BAA", Listed(frm))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub The_calculator_on_a_p1b_item_writes_days_of_15_minutes_and_total_minutes_into_the_list()
+        Dim alltherapy As New Action(Of Form)(Sub(f)
+                                                  Dim o As frmreviewp1b_options = CType(f, frmreviewp1b_options)
+                                                  o.lstoption.Items(2).Selected = True
+                                                  o.btnOK.PerformClick()
+                                              End Sub)
+        Dim minutes As New Action(Of Form)(Sub(f)
+                                               For Each kv In {"txt_sp1=20", "txt_sp2=10", "txt_sp7=30", "txt_ph3=45", "txt_psy6=15"}
+                                                   f.Controls(kv.Split("="c)(0)).Text = kv.Split("="c)(1)
+                                               Next
+                                               CType(f, frmreviewp1b_calculator).btnOK.PerformClick()
+                                           End Sub)
+        Using frm As frmreview = NewReview("A2X", "CYVATRA")
+            Using answers As New ModalAnswers()
+                Assert.True(frm.OpenReview())
+            End Using
+            frm.Show()
+            Row(frm, "P1BAA").Selected = True
+            Using answers As New ModalAnswers(alltherapy, minutes)
+                frm.btn_reviewitem.PerformClick()
+            End Using
+            Assert.Equal({"2", "60", "", "", "1", "45", "", "", "1", "15"}, {"P1BAA", "P1BAB", "P1BBA", "P1BBB", "P1BCA", "P1BCB", "P1BDA", "P1BDB", "P1BEA", "P1BEB"}.Select(Function(l) Row(frm, l).SubItems(3).Text).ToArray())
+        End Using
+    End Sub
+
 End Class

@@ -239,7 +239,8 @@ INSERT INTO MASTER (FIELDNAME, edittype, title, fielddata, fieldvalue, tag, help
   ('DATA_END', 18, NULL, NULL, NULL, NULL, NULL, 'Data end');
 
 -- Screen sets. CYVATRA30_00 holds the rules of the _9 (3_00_0) types, CYVATRA300 those of the older 3.0 types,
--- MDSSS000 those of CYVATRA 2.x; every item has its own TV entry. The others are CYVATRA 2.x item sets.
+-- MDSSS000 those of CYVATRA 2.x; every item has its own TV entry. The others are CYVATRA 2.x item sets;
+-- ADMITEX, QUART1X and ANNUALEX are those that screen_conversion makes when the therapy (T) items are included.
 INSERT INTO SCREENSETS (screensetname, title, "ORDER", rule_logic) VALUES
   ('CYVATRA30_00', 'CYVATRA 3.0 rules (3.00.0)', 90, '<TV name=''A0310A''><Rule type=''SIMPLE''><Logic>A0310A|=|99|</Logic><DISABLE>A0310B;</DISABLE></Rule></TV><TV name=''FILLER01''></TV><TV name=''ITM_SBST_CD''></TV><TV name=''FILLER02''></TV><TV name=''A0310B''></TV><TV name=''FILLER03''></TV><TV name=''A0500A''></TV><TV name=''FILLER04''></TV><TV name=''A2300''></TV><TV name=''FILLER05''></TV><TV name=''A1600''></TV><TV name=''FILLER06''></TV><TV name=''G0110A1''></TV><TV name=''G0110A2''></TV><TV name=''G0110B1''></TV><TV name=''G0110B2''></TV><TV name=''FILLER07''></TV><TV name=''G0110H1''></TV><TV name=''G0110H2''></TV><TV name=''G0110I1''></TV><TV name=''G0110I2''></TV><TV name=''FILLER08''></TV><TV name=''I8000A''></TV><TV name=''FILLER09''></TV><TV name=''K0200A''></TV><TV name=''FILLER10''></TV><TV name=''DATA_END''></TV>'),
   ('CYVATRA300', 'CYVATRA 3.0 rules', 91, '<TV name=''A0310A''><Rule type=''SIMPLE''><Logic>A0310A|=|99|</Logic><DISABLE>A0310B;</DISABLE></Rule></TV><TV name=''FILLER01''></TV><TV name=''ITM_SBST_CD''></TV><TV name=''FILLER02''></TV><TV name=''A0310B''></TV><TV name=''FILLER03''></TV><TV name=''A0500A''></TV><TV name=''FILLER04''></TV><TV name=''A2300''></TV><TV name=''FILLER05''></TV><TV name=''A1600''></TV><TV name=''FILLER06''></TV><TV name=''G0110A1''></TV><TV name=''G0110A2''></TV><TV name=''G0110B1''></TV><TV name=''G0110B2''></TV><TV name=''FILLER07''></TV><TV name=''G0110H1''></TV><TV name=''G0110H2''></TV><TV name=''G0110I1''></TV><TV name=''G0110I2''></TV><TV name=''FILLER08''></TV><TV name=''I8000A''></TV><TV name=''FILLER09''></TV><TV name=''K0200A''></TV><TV name=''FILLER10''></TV><TV name=''DATA_END''></TV>'),
@@ -249,14 +250,23 @@ INSERT INTO SCREENSETS (screensetname, title, "ORDER", rule_logic) VALUES
   ('ANNUAL', 'Annual', 3, NULL),
   ('DISCHARG', 'Discharge', 4, NULL),
   ('DISCH2', 'Discharge (no ADL)', 5, NULL),
-  ('REENTER', 'Reentry', 6, NULL);
+  ('REENTER', 'Reentry', 6, NULL),
+  ('ADMITEX', 'Admission with therapy', 7, NULL),
+  ('QUART1X', 'Quarterly with therapy', 8, NULL),
+  ('ANNUALEX', 'Annual with therapy', 9, NULL);
 INSERT INTO SCREENS (SCREENSETNAME, SCREENNAME) VALUES
   ('ADMISSIO', 'ADMSCR'),
   ('ANNUAL', 'ADMSCR'),
   ('QUARTER1', 'QTRSCR'),
   ('DISCHARG', 'DISSCR'),
   ('DISCH2', 'DISSCR'),
-  ('REENTER', 'REESCR');
+  ('REENTER', 'REESCR'),
+  ('ADMITEX', 'ADMSCR'),
+  ('ADMITEX', 'THERSCR'),
+  ('QUART1X', 'QTRSCR'),
+  ('QUART1X', 'THERSCR'),
+  ('ANNUALEX', 'ADMSCR'),
+  ('ANNUALEX', 'THERSCR');
 INSERT INTO VIEWS (SCREENNAME, fieldname) VALUES
   ('ADMSCR', 'RECTYPE'),
   ('ADMSCR', 'AA1a'),
@@ -327,7 +337,17 @@ INSERT INTO VIEWS (SCREENNAME, fieldname) VALUES
   ('REESCR', 'RECTYPE'),
   ('REESCR', 'AA8a'),
   ('REESCR', 'AA8b'),
-  ('REESCR', 'A4a');
+  ('REESCR', 'A4a'),
+  ('THERSCR', 'P1BAA'),
+  ('THERSCR', 'P1BAB'),
+  ('THERSCR', 'P1BBA'),
+  ('THERSCR', 'P1BBB'),
+  ('THERSCR', 'P1BCA'),
+  ('THERSCR', 'P1BCB'),
+  ('THERSCR', 'P1BDA'),
+  ('THERSCR', 'P1BDB'),
+  ('THERSCR', 'P1BEA'),
+  ('THERSCR', 'P1BEB');
 
 -- System filters: item lists are INCLUDE; then keys (3.0: itm_mstr_key; CYVATRA 2.x: export_order).
 INSERT INTO FILTERS (newid, name, description, filter_forms, filter_fieldnames, filter_rule1) VALUES

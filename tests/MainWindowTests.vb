@@ -178,12 +178,22 @@ Public Class MainWindowTests
             f.Dispose()
         End Try
         Dim zip As String = Directory.GetFiles(pubBackupPath, "*.zip").Single()
-        Dim contents As Collection = Nothing
-        GetZipContents(zip, contents)
-        Assert.Equal({"mdsdave.mdb", "mdsdict.mdb", "swbdict.mdb", "icd9.mdb", "icd10.mdb"}, Enumerable.Range(1, contents.Count \ 4).Select(Function(i) CStr(contents("NAME" & i))).ToArray())
-
+        ' The file dialog is answered as a user does: the zip's path typed as the file name, then Open.
+        Dim pick As New Action(Of Form)(Sub(fd)
+                                            fd.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = zip
+                                            fd.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                                        End Sub)
         Assert.True(TransactionExecute(QCDataConn, "DELETE FROM USERS"))
-        UnzipFile(zip, False, pubapppath)
+        f = OpenMain()
+        Try
+            Using answers As New ModalAnswers(pick, DialogResult.Yes)
+                f.mnurestore.PerformClick()
+                Assert.Contains("mdsdave.mdb", answers.Seen(1))
+                Assert.Contains("The files were restored from " & zip, answers.Seen(2))
+            End Using
+        Finally
+            f.Dispose()
+        End Try
         Assert.Equal(1, Count("select * from users where userid='ADMIN'"))
     End Sub
 

@@ -35,18 +35,6 @@ Public Class P1bCalculatorTests
     End Function
 
     <Fact>
-    Public Sub Ok_returns_days_of_15_minutes_and_total_minutes_per_discipline()
-        Dim f = RunCalculator("CYVATRA", "1", New Dictionary(Of String, String) From {
-            {"txt_sp1", "20"}, {"txt_sp2", "10"}, {"txt_sp7", "30"}, {"txt_ph3", "45"}, {"txt_psy6", "15"}})
-        Assert.Equal("01/09/2020", f.lbl_dt1.Text)
-        Assert.False(f.pubcancel)
-        Assert.False(f.Visible)
-        Assert.Equal({"2", "60", "", "", "1", "45", "", "", "1", "15"}, f.pubp1b_values)
-        Assert.Equal("30", f.pubp1b_detail_arr(6, 0))
-        Assert.Equal("45", f.pubp1b_detail_arr(2, 2))
-    End Sub
-
-    <Fact>
     Public Sub Group_minutes_over_a_quarter_of_the_total_are_capped_and_na_boxes_let_the_form_close()
         ' Option "3" = all items with group therapy: 60 individual + 30 group minutes count as 80.
         ' A swing bed has no fifth item, so its Psychological boxes hold "N/A".

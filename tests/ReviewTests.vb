@@ -1,5 +1,6 @@
-' The review window: open to the item list, one item reviewed with
-' a skip rule firing, save and reopen. The grouper DLLs are missing, so their messages are answered.
+' The review window: open to the item list, one item reviewed with a skip rule firing, save and
+' reopen, the item set with the therapy items, and the P1B calculator on a P1B item. The grouper
+' DLLs are missing, so their messages are answered.
 Public Class ReviewTests
 
     Private Shared Function Put(ByVal s As String, ByVal pos As Integer, ByVal value As String) As String

@@ -374,6 +374,17 @@ NextChar:
     End If
   End Sub
   ''' <summary>
+  ''' Sizes the label of a message form: as wide as the longest line of thetext (at most 95% of the
+  ''' working area), as high as the wrapped text, and with room below the last line, where an
+  ''' underscore is drawn. GetMaxWidth needs pubFontSize set.
+  ''' </summary>
+  Public Sub SizeMessageLabel(ByVal label As Label, ByVal thetext As String)
+    label.AutoSize = False
+    label.Width = GetMaxWidth(thetext)
+    AutoSizeHeight(label)
+    label.Height += label.Font.Height \ 4
+  End Sub
+  ''' <summary>
   ''' Sizes the client area to fit largesttext on one line plus textPadding on every side. Text
   ''' measuring 100x16 with padding 4 gives 108x24.
   ''' </summary>

@@ -32,16 +32,8 @@ Public Class frmMsgBx
             btnNo.Font = New Font(lbl_font.Name, pubFontSize, FontStyle.Regular)
         End If
         lbl_message.Text = pubtext
-        ' The label is as wide as the longest line, at most 95% of the working area, and as high as
-        ' the wrapped text. GetMaxWidth needs a font size, so before the preferences are read the
-        ' label keeps its own size.
-        If pubFontSize > 0 Then
-            lbl_message.AutoSize = False
-            lbl_message.Width = GetMaxWidth(pubtext)
-            AutoSizeHeight(lbl_message)
-            ' Room below the last line, where an underscore is drawn.
-            lbl_message.Height += lbl_message.Font.Height \ 4
-        End If
+        ' Before the preferences are read (pubFontSize 0) the label keeps its own size.
+        If pubFontSize > 0 Then SizeMessageLabel(lbl_message, pubtext)
         lbl_message.AccessibleName = pubtext
         btnYes.Top = lbl_message.Bottom + pubvertical_separation
         btnNo.Top = btnYes.Top

@@ -35,6 +35,10 @@ Public Class ReviewTests
         Return frm.lvw_items.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.StartsWith(location & "."))
     End Function
 
+    Private Shared Function Listed(ByVal frm As frmreview) As String()
+        Return frm.lvw_items.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text.Split("."c)(0)).ToArray()
+    End Function
+
     Public Sub New()
         TestDb.Fresh()
         pubFontSize = 10
@@ -90,7 +94,7 @@ Public Class ReviewTests
             Using frm As frmreview = NewReview("A30", "CYVATRA30_9")
                 Assert.True(frm.OpenReview())
                 frm.cbo_filter.SelectedItem = frm.cbo_filter.Items.Cast(Of clsItems)().First(Function(i) i.ItemIDNumber = CLng(id))
-                Dim shown As String() = frm.lvw_items.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text.Split("."c)(0)).ToArray()
+                Dim shown As String() = Listed(frm)
                 Assert.Contains("A0310A", shown)
                 Assert.Contains("G0110A1", shown)
                 Assert.DoesNotContain("K0200A", shown)
@@ -105,10 +109,6 @@ Public Class ReviewTests
                    o.chk_t.Checked = therapy
                    o.btnOK.PerformClick()
                End Sub
-    End Function
-
-    Private Shared Function Listed(ByVal frm As frmreview) As String()
-        Return frm.lvw_items.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text.Split("."c)(0)).ToArray()
     End Function
 
     <Fact>
@@ -141,8 +141,9 @@ Public Class ReviewTests
                                                   o.btnOK.PerformClick()
                                               End Sub)
         Dim minutes As New Action(Of Form)(Sub(f)
-                                               For Each kv In {"txt_sp1=20", "txt_sp2=10", "txt_sp7=30", "txt_ph3=45", "txt_psy6=15"}
-                                                   f.Controls(kv.Split("="c)(0)).Text = kv.Split("="c)(1)
+                                               For Each kv In New Dictionary(Of String, String) From {
+                                                       {"txt_sp1", "20"}, {"txt_sp2", "10"}, {"txt_sp7", "30"}, {"txt_ph3", "45"}, {"txt_psy6", "15"}}
+                                                   f.Controls(kv.Key).Text = kv.Value
                                                Next
                                                CType(f, frmreviewp1b_calculator).btnOK.PerformClick()
                                            End Sub)

@@ -100,6 +100,9 @@ Module Transaction
 			OpenRecordsetNetworkTest = True
 			mydata = Nothing
 		Catch excep As Exception
+			myConnection.Close()
+			myCommand.Dispose()
+			myAdapter.Dispose()
 			' Error number 5 gets the longer explanation. Any other failure shows the exception
 			' text. Either way this function only returns False and does not end the program
 			' itself.

@@ -297,6 +297,7 @@ Module basInference
                             ' An unchecked or blank trigger is handled only under option "2".
                             If clear_check_option = "2" And (leftside = Nothing Or leftside = "@" Or leftside = "0") Then
                                 any_blank = False
+                                any_checked = False
                                 For av = 1 To svar.rules(r).action_variables.Count
                                     check_var = svar.rules(r).action_variables(av).name
                                     If Mid(check_var, 1, 2) = "C|" Then

@@ -23,6 +23,15 @@ Partial Module basloaddata
         Dim thetitleheader As String = ""
         Dim thetitletext As String = ""
 
+        ' A filter id gives the item and section lists as Load_Review_List reads them; a blank id
+        ' leaves them empty.
+        If filterid <> "" Then
+            If Get_Filter_Data_Review(filterid, "", "", thetmpAction, thefilter, dictConn, False) Then
+                If InStr(thetmpAction, "INCLUDE;") = 1 Then bolview = True
+                If InStr(thefilter, "INCLUDE;") = 1 Then useUTD = True
+            End If
+        End If
+
         If thetype = "CYVATRA" Then
 
             If InStr(thefilter, ";Section V;") > 0 Or InStr(thefilter, ";Section U;") > 0 Or InStr(thefilter, ";Administrative;") > 0 Or InStr(thefilter, ";Attestation;") > 0 Or InStr(thefilter, ";Prior data;") > 0 Then

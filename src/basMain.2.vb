@@ -88,9 +88,8 @@ Partial Module basMain
         ' file is still in place. The next start then tries the staging again, because the import
         ' copy is still absent.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        ' CopyFile is called without overwrite, so it throws if this .OLD file already exists.
-        ' Startup then stops at ExitHere with the read/write access message.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        ' An .OLD file left by an earlier staging is overwritten.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         ' Deleting the source is what keeps this block from running again on the next start. The
         ' import check above only applies while the import copy exists.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
@@ -100,7 +99,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_SWB_TEST_DATA.TXT") Then 'This checks for an existing import SWB DATA file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_SWB_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_SWB_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_SWB_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_SWB_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_SWB_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_SWB_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_SWB_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_SWB_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -110,7 +109,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -119,7 +118,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-02-1_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -128,7 +127,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-10-1_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -137,7 +136,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-11-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -146,7 +145,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-12-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -155,7 +154,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-13-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -164,7 +163,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-14-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -173,7 +172,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-15-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -182,7 +181,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_1-16-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -191,7 +190,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-01-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -201,7 +200,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_2-02-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -210,7 +209,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If
@@ -219,7 +218,7 @@ Partial Module basMain
     If Not My.Computer.FileSystem.FileExists(pubapppath & "import\CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT") Then 'This checks for an existing import file already present in the import directory.
       If My.Computer.FileSystem.FileExists(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT") Then 'This checks for an incoming TXT file in the CYVATRA QC directory.
         My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT", pubapppath & "import\CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT") 'This copies the TXT file from the CYVATRA QC main directory to the CYVATRA QC Import directory.
-        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.OLD") 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
+        My.Computer.FileSystem.CopyFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT", pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.OLD", True) 'This copies the TXT to an OLD file.  This prevents the file from being copied back over again when the program is restarted.
         My.Computer.FileSystem.DeleteFile(pubapppath & "CYVATRA_QC_CYVATRA30_3-00-0_TEST_DATA_2020.TXT") 'This deletes the TXT file from the source folder.
       End If
     End If

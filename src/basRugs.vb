@@ -215,6 +215,7 @@ Module basRugs
                 MedicareRUG.sModel = sModel
 
                 If Get_CMI_Data(sCMISetCode, dictconn, sCMISetArray, MedicareRUG.sCMISetCode, MedicareRUG.sCMISetName) = False Then
+                    Do_RUGS_SWB = False
                     Exit Function
                 End If
 
@@ -304,6 +305,7 @@ Module basRugs
                 ' The same weight array is refilled with the state set before the second call, so
                 ' the Medicare weights are no longer in it afterwards.
                 If Get_CMI_Data(StateCMISetCode, dictconn, sCMISetArray, StateRUG.sCMISetCode, StateRUG.sCMISetName) = False Then
+                    Do_RUGS_SWB = False
                     Exit Function
                 End If
 
@@ -829,6 +831,7 @@ gotit:
                 MedicareRUG.sModel = sModel
 
                 If Get_CMI_Data(CMISetCode, dictconn, sCMISetArray, MedicareRUG.sCMISetCode, MedicareRUG.sCMISetName) = False Then
+                    Do_RUGS_CYVATRA = False
                     Exit Function
                 End If
 
@@ -909,6 +912,7 @@ gotit:
                 ' same set, model, rehab type and quarterly flag, and they differ only in how
                 ' AssessmentRUGCalcType picks the hierarchical or index-maximizing group.
                 If Get_CMI_Data(sCMISetCode, dictconn, sCMISetArray, StateRUG.sCMISetCode, StateRUG.sCMISetName) = False Then
+                    Do_RUGS_CYVATRA = False
                     Exit Function
                 End If
 
@@ -967,6 +971,7 @@ gotit:
 
         Catch
             FuMsg("Could not do RUGS: " & Err.Description)
+            Do_RUGS_CYVATRA = False
         End Try
     End Function
     ''' <summary>

@@ -41,6 +41,8 @@ Module basShare
     ' than the bare text.
     AutoSizeControl(ab, 0, ab.Text + "zebrasku")
     GetMaxWidth = ab.Width
+    ab.Font.Dispose()
+    ab.Dispose()
     ' pubworkingwindowwidth is set by CenterForm. With a working width of 1920 the result is at
     ' most 1824.
     If GetMaxWidth > 0.95 * pubworkingwindowwidth Then GetMaxWidth = 0.95 * pubworkingwindowwidth
@@ -67,6 +69,9 @@ Module basShare
     fn = Replace(fn, ",", " ")
     fn = Replace(fn, ".", " ")
     fn = Replace(fn, ";", " ")
+    fn = Replace(fn, ":", " ")
+    fn = Replace(fn, "?", " ")
+    fn = Replace(fn, "|", " ")
     ValidFileName = fn
   End Function
   ''' <summary>
@@ -127,7 +132,7 @@ bad_locstr:
     ParseChar = Nothing
     getstr = Nothing
     If LOCPARS = "" Then Exit Function
-    For cIndex = 1 To Len(Trim(LOCPARS))
+    For cIndex = 1 To Len(LOCPARS)
       [cChar] = Mid(LOCPARS, cIndex, 1)
       If [cChar] = matchchar Then
         cnum = cnum + 1
@@ -279,13 +284,13 @@ NextChar:
   End Function
   ''' <summary>
   ''' Pads the trimmed value with zeros on the left: (5, "42") gives "00042". A value longer than
-  ''' length keeps its first length characters.
+  ''' length keeps the first length characters of its trimmed text.
   ''' </summary>
   Public Function Pad_Leading_Zeros(ByVal length As Integer, ByVal value As String) As String
     If Len(Trim(value)) = length Then
       Pad_Leading_Zeros = Trim(value)
     ElseIf Len(Trim(value)) > length Then
-      Pad_Leading_Zeros = Mid(value, 1, length)
+      Pad_Leading_Zeros = Mid(Trim(value), 1, length)
     Else
       Pad_Leading_Zeros = StrDup(length - Len(Trim(value)), "0") & Trim(value)
     End If
@@ -370,8 +375,8 @@ NextChar:
     If control.Text <> "" Then
       newHeight = g.MeasureString(control.Text, control.Font, control.Width).Height
       control.Height = newHeight
-      g.Dispose()
     End If
+    g.Dispose()
   End Sub
   ''' <summary>
   ''' Sizes the label of a message form: as wide as the longest line of thetext (at most 95% of the
@@ -523,7 +528,7 @@ errhandler:
     Try
       With FileDialog1
         .Title = "Select the file to be used for " + locMsg + "."
-        .InitialDirectory = default_file
+        .InitialDirectory = Path.GetDirectoryName(default_file)
       End With
 
       Dim dlgResult As DialogResult

@@ -211,6 +211,7 @@ L0:
                 mform.talk508 = "" 'speak this text instead of the "Message" part
                 mform.pubtext = themsg
                 mform.ShowDialog()
+                mform.Dispose()
                 mform = Nothing
             Else
             End If
@@ -226,6 +227,7 @@ L0:
             mform.pubtext = themsg
             mform.talk508 = speaktext
             mform.ShowDialog()
+            mform.Dispose()
             mform = Nothing
         Else
         End If

@@ -129,8 +129,10 @@ Module basexchange
                 assessment_type = GetAssessmentType(asmt_string)
 
                 ' An unrecognised assessment string leaves saveprocess False, so nothing is
-                ' written and nothing is counted, but the import continues.
+                ' written and nothing is counted, but the import continues. Its id is cleared, so
+                ' the cross-reference and review blocks that follow it are skipped too.
                 If assessment_type = "" Then
+                    fu_asmt_id = ""
                     GoTo skip_assessment
                 ElseIf assessment_type = "CYVATRA" Then
                     saveprocess = True
@@ -278,6 +280,7 @@ Module basexchange
                 End If
             ElseIf table_name = "STAY_ASMT_XREF" Then
                 'Reference Table
+                If fu_asmt_id = "" Then GoTo skip_assessment
                 saveprocess = True
                 record_id = Get_Xref_ID(fu_asmt_id, fu_mr_id)
                 If record_id = "ERROR" Then Exit Try
@@ -286,6 +289,7 @@ Module basexchange
                     ' through Exit Try, so this table never reaches the generic save below.
                     If Add_Assessment_Xref(fu_asmt_id, fu_mr_id) = False Then
                         record_id = "ERROR"
+                        Exit Try
                     End If
                     add_record = True
                     Exit Try
@@ -294,6 +298,7 @@ Module basexchange
                     Exit Try
                 End If
             ElseIf table_name = "EXPORT" Then
+                If fu_asmt_id = "" Then GoTo skip_assessment
                 saveprocess = True
                 record_id = Get_Export_ID(" fu_asmt_id='" & fu_asmt_id & "' ")
                 If record_id = "ERROR" Then Exit Try

@@ -80,70 +80,70 @@ exitit:
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10046 Then no_printout = True
+                    If Val(filterid) = 10046 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_1" Or thetype = "SWB30_1" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10070 Then no_printout = True
+                    If Val(filterid) = 10070 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_2" Or thetype = "SWB30_2" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10094 Then no_printout = True
+                    If Val(filterid) = 10094 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_3" Or thetype = "SWB30_3" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10118 Then no_printout = True
+                    If Val(filterid) = 10118 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_4" Or thetype = "SWB30_4" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10142 Then no_printout = True
+                    If Val(filterid) = 10142 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_5" Or thetype = "SWB30_5" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10166 Then no_printout = True
+                    If Val(filterid) = 10166 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_6" Or thetype = "SWB30_6" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10190 Then no_printout = True
+                    If Val(filterid) = 10190 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_7" Or thetype = "SWB30_7" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10231 Then no_printout = True
+                    If Val(filterid) = 10231 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_8" Or thetype = "SWB30_8" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10256 Then no_printout = True
+                    If Val(filterid) = 10256 Then no_printout = True
                 End If
             ElseIf thetype = "CYVATRA30_9" Or thetype = "SWB30_9" Then
                 'determine if it is not only Section X
                 If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
                     no_printout = True
                 Else
-                    If CDbl(filterid) = 10281 Then no_printout = True
+                    If Val(filterid) = 10281 Then no_printout = True
                 End If
             ElseIf thetype = "SWB" Then
                 'determine if it is not only Section V
@@ -271,7 +271,7 @@ exitit:
                             ElseIf edittype = 1 Then
                                 cyvatra_value = Get_Item_Lookup(mvars, z, cyvatra_value)
                             ElseIf edittype = 7 Then
-                                If cyvatra_value = "-" Or cyvatra_value = "^" Or cyvatra_value = "--------" Then
+                                If cyvatra_value = "-" Or cyvatra_value = "^" Or cyvatra_value = "99" Then
                                     cyvatra_value = Get_Item_Lookup(mvars, z, cyvatra_value)
                                 End If
                             ElseIf edittype = 10 Then

@@ -145,7 +145,7 @@ Partial Module basloaddata
                                     review_val = Get_Item_Lookup(mvars, i, review_val)
 
                                 ElseIf edittype = 7 Then
-                                    If review_val = "-" Or review_val = "^" Or review_val = "--------" Then
+                                    If review_val = "-" Or review_val = "^" Or review_val = "99" Then
                                         review_val = Get_Item_Lookup(mvars, i, review_val)
                                     End If
                                 ElseIf edittype = 10 Then
@@ -304,6 +304,7 @@ Partial Module basloaddata
         Dim varcode As String
         Dim thislen As Long
         Dim found_firstword As Boolean
+        Dim found_number As Boolean
         Dim added_secondword As Boolean
         Dim added_thirdword As Boolean
         Dim added_fourthword As Boolean
@@ -330,6 +331,7 @@ Partial Module basloaddata
                 Exit Function
             End If
             firstword = 0
+            found_number = False
             found_firstword = False
             added_secondword = False
             added_thirdword = False
@@ -351,8 +353,9 @@ Partial Module basloaddata
             For pos = 10 To Len(thevar)
                 testchar = Mid(thevar, pos, 1)
                 'found a Carat so return the last word
-                If testchar = character_separator And firstword = 0 Then
+                If testchar = character_separator And found_number = False Then
                     firstword = Val(testword)
+                    found_number = True
                     testword = Nothing
                 ElseIf testchar = character_separator And found_firstword = False Then
                     If testword <> Nothing Then

@@ -365,8 +365,12 @@ err_trap:
                 GoTo err_trap
             End If
             With rs.Tables("BASE")
-                ' Only the first row matching rectype is used. rectype must match at least one
-                ' val_id row, or Rows(0) fails.
+                ' Only the first row matching rectype is used. A rectype without a val_id row
+                ' leaves the list empty.
+                If .Rows.Count = 0 Then
+                    FuMsg("Cannot read screenset data: no item set for record type " & rectype & ".")
+                    GoTo err_trap
+                End If
                 listview1.Items.Add("# " & CStr(1) & deftext & " " & .Rows(0).Item("val_txt"))
                 listbox1.Items.Add("DEFAULT")
                 listbox2.Items.Add("01")

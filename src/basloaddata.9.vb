@@ -236,6 +236,7 @@ Module basloaddata
         Dim location_desc As String = ""
         Dim isgrouptherapy As Boolean
 
+        listview1.Items.Clear()
         ' The 4th character of location picks the discipline. D and E are marked as group therapy.
         ' Any other character leaves the description empty, so option 2 reads "Use calculator,
         ' items ONLY".

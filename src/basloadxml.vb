@@ -92,8 +92,9 @@ Module basloadxml
                                     w_logicrul = w_logicrul & c
                                 End If
                             Next index
-                            ' A trailing semicolon lets a single name still produce one condition.
-                            If InStr(w_lhs_variable, ";") = 0 Then
+                            ' A missing trailing semicolon is added, so the last name also produces
+                            ' a condition.
+                            If Right(w_lhs_variable, 1) <> ";" Then
                                 w_lhs_variable = w_lhs_variable & ";"
                             End If
                             ' capture single rule

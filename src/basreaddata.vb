@@ -147,6 +147,7 @@ Module basreaddata
                         Get_Help_Data = ""
                     End If
                 End With
+                xdata.Dispose()
             End If
         Else
             If gethelpid = True Then
@@ -1094,7 +1095,7 @@ Module basreaddata
             locAA8a = "0" & locAA8a
         End If
 
-        If locRAI <> "NT" Or locRAI <> "ST" Then
+        If locRAI <> "NT" And locRAI <> "ST" Then
             ' The date is read from position 486 and must be exactly 8 characters after trimming,
             ' or the function returns "".
             locrefdate = Trim(Mid(locdatastring, 486, 8))
@@ -1122,9 +1123,9 @@ Module basreaddata
             locrefdate = date_format(locrefdate)
             mywhere = " fu_patient_id = '" & Replace(locResID, "'", "''") & "' AND asmt_primary_reason = " & nullcheck(Trim(locAA8a)) & " AND asmt_secondary_reason = " & nullcheck(Trim(locaa8b)) & " AND asmt_reference_date = " & nullcheck(Trim(locrefdate)) & ""
             If Len(locRAI) = 3 Then
-                mywhere = mywhere & " AND mid(asmt_string,11,3) = '" & nullcheck(Trim(locRAI)) & "' " & ""
+                mywhere = mywhere & " AND mid(asmt_string,11,3) = " & nullcheck(Trim(locRAI)) & " " & ""
             Else
-                mywhere = mywhere & " AND mid(asmt_string,11,2) = '" & nullcheck(Trim(locRAI)) & "' " & ""
+                mywhere = mywhere & " AND mid(asmt_string,11,2) = " & nullcheck(Trim(locRAI)) & " " & ""
             End If
             refdate = locrefdate
 

@@ -34,7 +34,7 @@ Partial Module basreview
                         ' MM/YYYY becomes YYYYMM followed by two spaces in place of the day.
                         Build_Review_String_value = Mid(Trim(value_to_use), 4, 4) & Mid(Trim(value_to_use), 1, 2) & "  "
                     ElseIf Len(Trim(value_to_use)) = 4 Then
-                        Build_Review_String_value = value_to_use & "    "
+                        Build_Review_String_value = Trim(value_to_use) & "    "
                     Else
                         Build_Review_String_value = RTrim(value_to_use) & Space(fldlen - Len(RTrim(value_to_use)))
                     End If

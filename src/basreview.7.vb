@@ -130,6 +130,7 @@ Partial Module basreview
                     ' False. Outside review mode, screens and screenset may already hold NONE/999
                     ' from the CYVATRA 3.0 branch, and they stay that way.
                     If .puboption = "" Then
+                        .Dispose()
                         frmreviewoptionsobj = Nothing
                         Get_Assessment_default_items = False
                         Exit Function
@@ -142,6 +143,7 @@ Partial Module basreview
                         mdstandu = .pubmdstandu & ""
                         rugsfilter = .pubrugsfilter
                     End If
+                    .Dispose()
                 End With
 
                 frmreviewoptionsobj = Nothing

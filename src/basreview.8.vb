@@ -23,8 +23,9 @@ Partial Module basreview
                    assessmenttype = "NPE" Or assessmenttype = "OSA" Or assessmenttype = "IPA" Then
                 'SEE IF ITS AN CYVATRA 3.0
                 assessmentdateused = Mid$(datastring, 490, 2) & "/" & Mid$(datastring, 492, 2) & "/" & Mid$(datastring, 486, 4)
-                ' A date that cannot be read returns the base version and is never parsed.
-                If Not IsDate(assessmentdateused) Then
+                ' A date that cannot be read as MM/dd/yyyy returns the base version and is never
+                ' parsed.
+                If Not DateTime.TryParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat, Globalization.DateTimeStyles.None, Nothing) Then
                     Return "CYVATRA30"
                 End If
                 ' The cutoffs are tested newest first because every test is "on or after"; with
@@ -65,7 +66,7 @@ Partial Module basreview
              assessmenttype = "SPE" Then
                 'SEE IF ITS A SWING BED 3.0
                 assessmentdateused = Mid$(datastring, 490, 2) & "/" & Mid$(datastring, 492, 2) & "/" & Mid$(datastring, 486, 4)
-                If Not IsDate(assessmentdateused) Then
+                If Not DateTime.TryParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat, Globalization.DateTimeStyles.None, Nothing) Then
                     Return "SWB30"
                 End If
                 If DateTime.Compare(DateTime.ParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat), DateTime.ParseExact("10/01/2019", "MM/dd/yyyy", myDTFormat)) >= 0 Then
@@ -156,6 +157,7 @@ Partial Module basreview
             frmlocal.publocation = location
             frmlocal.ShowDialog()
             option_selected = frmlocal.puboption
+            frmlocal.Dispose()
             frmlocal = Nothing
             ' "-1" means the normal item dialog is used. An empty option means the choice was
             ' abandoned.
@@ -188,6 +190,7 @@ Partial Module basreview
                 Else
                     ReviewItem = False
                 End If
+                frmcalculator.Dispose()
                 frmcalculator = Nothing
                 Exit Function
             End If
@@ -228,6 +231,7 @@ Partial Module basreview
         Else
             ReviewItem = False
         End If
+        frmitm.Dispose()
         frmitm = Nothing
 
     End Function

@@ -624,9 +624,9 @@ L0:
                 End If
                 Add_Update_Filter = False
             End If
-            If add_record Then
-                ' max(newid) is taken as the new filter's id. This holds only if newid grows with
-                ' each insert and nothing else inserts in between.
+            If add_record And Add_Update_Filter Then
+                ' After a successful insert, max(newid) is taken as the new filter's id. This holds
+                ' only if newid grows with each insert and nothing else inserts in between.
                 thefilterid = Get_Single_value("select max(newid) as thevalue from filters ", QCDataConn) & ""
             End If
 

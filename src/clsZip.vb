@@ -31,7 +31,7 @@ Module basZip
         strmFile.Read(abyBuffer, 0, abyBuffer.Length)
 
         '== associate our stream with a new ZipEntry instance,
-        Dim objZipEntry As New ZipEntry(f)
+        Dim objZipEntry As New ZipEntry(Path.GetFileName(f))
         'and set the DateTime member
         objZipEntry.DateTime = DateTime.Now
 
@@ -65,7 +65,8 @@ Module basZip
       '== the Close method flushes and closes the stream
       strmZipOutputStream.Close()
     Catch ex As Exception
-      ' Failures propagate to the caller.
+      ' Failures propagate to the caller, after the archive is closed.
+      strmZipOutputStream.Close()
       Throw ex
     End Try
   End Sub
@@ -86,59 +87,64 @@ Module basZip
 
     'compression level 0-9 where 0=none, 9=max
     strmZipOutputStream.SetLevel(6)
+    Try
+      '== Loop through the files
+      For Each objZipFile In FilesToZip
+        '== Here we declare and instantiate a new filestream and pass in the file name of the entry.
+        Dim strmFile As FileStream = File.OpenRead(objZipFile.FileName)
 
-    '== Loop through the files
-    For Each objZipFile In FilesToZip
-      '== Here we declare and instantiate a new filestream and pass in the file name of the entry.
-      Dim strmFile As FileStream = File.OpenRead(objZipFile.FileName)
+        '== now we declare a buffer to hold the read in data from our stream, and we size it to the length of our stream
+        Dim abyBuffer(CInt(strmFile.Length - 1)) As Byte
 
-      '== now we declare a buffer to hold the read in data from our stream, and we size it to the length of our stream
-      Dim abyBuffer(CInt(strmFile.Length - 1)) As Byte
+        '== and now we read from our stream - the Read method reads the bytes into our buffer.
+        strmFile.Read(abyBuffer, 0, abyBuffer.Length)
 
-      '== and now we read from our stream - the Read method reads the bytes into our buffer.
-      strmFile.Read(abyBuffer, 0, abyBuffer.Length)
+        '== associate our stream with a new ZipEntry instance,
+        strZipFileName = Path.GetFileName(objZipFile.FileName)
+        ' Only the bare file name is kept, so two files with the same name in different folders get
+        ' the same entry name.
+        Dim objZipEntry As New ZipEntry(strZipFileName)
 
-      '== associate our stream with a new ZipEntry instance,
-      strZipFileName = Path.GetFileName(objZipFile.FileName)
-      ' Only the bare file name is kept, so two files with the same name in different folders get
-      ' the same entry name.
-      Dim objZipEntry As New ZipEntry(strZipFileName)
+        'and set the DateTime member
+        objZipEntry.DateTime = objZipFile.FileDateTime
 
-      'and set the DateTime member
-      objZipEntry.DateTime = objZipFile.FileDateTime
+        '== and set the Size member
+        objZipEntry.Size = strmFile.Length
 
-      '== and set the Size member
-      objZipEntry.Size = strmFile.Length
+        '== and now we close our stream, as its work is done
+        strmFile.Close()
 
-      '== and now we close our stream, as its work is done
-      strmFile.Close()
+        '== now to the actual Zipping...
 
-      '== now to the actual Zipping...
+        '== first, we re-set the Crc32 object, in case it had been used already...
+        objCrc32.Reset()
 
-      '== first, we re-set the Crc32 object, in case it had been used already...
-      objCrc32.Reset()
+        '== Now we Update our Crc32 with our byte array
+        objCrc32.Update(abyBuffer)
 
-      '== Now we Update our Crc32 with our byte array
-      objCrc32.Update(abyBuffer)
+        '== Now we set our ZipEntry's Crc to the Value property of our Crc32 object
+        objZipEntry.Crc = objCrc32.Value
 
-      '== Now we set our ZipEntry's Crc to the Value property of our Crc32 object
-      objZipEntry.Crc = objCrc32.Value
+        '== Now we call the PutNextEntry method of the ZipOutputStream instance we created above, and pass to it
+        '  the ZipENtry instance we just created
+        '  Note that this creates the ENTRY header.
+        strmZipOutputStream.PutNextEntry(objZipEntry)
 
-      '== Now we call the PutNextEntry method of the ZipOutputStream instance we created above, and pass to it
-      '  the ZipENtry instance we just created
-      '  Note that this creates the ENTRY header.
-      strmZipOutputStream.PutNextEntry(objZipEntry)
+        '== And now we write the Entry file data
+        '  this adds the file contents to the ZIP file...
+        strmZipOutputStream.Write(abyBuffer, 0, abyBuffer.Length)
+      Next
 
-      '== And now we write the Entry file data
-      '  this adds the file contents to the ZIP file...
-      strmZipOutputStream.Write(abyBuffer, 0, abyBuffer.Length)
-    Next
+      '== Finally, Close the ZipOutputStream - we do this by calling the Finish method of the instance we created above.
+      strmZipOutputStream.Finish()
 
-    '== Finally, Close the ZipOutputStream - we do this by calling the Finish method of the instance we created above.
-    strmZipOutputStream.Finish()
-
-    '== the Close method flushes and closes the stream
-    strmZipOutputStream.Close()
+      '== the Close method flushes and closes the stream
+      strmZipOutputStream.Close()
+    Catch ex As Exception
+      ' The archive is closed before the failure goes to the caller.
+      strmZipOutputStream.Close()
+      Throw ex
+    End Try
   End Sub
   ''' <summary>
   ''' ZipContents is replaced by a new Collection. Each entry adds name, date, uncompressed size and
@@ -179,6 +185,7 @@ Module basZip
       'Finally, close the ZipInputStream
       objZip.Close()
     Catch ex As Exception
+      objZip.Close()
       Throw ex
     End Try
   End Sub
@@ -220,12 +227,12 @@ Module basZip
           If UseZipDirectory Then
             Directory.CreateDirectory(dirname)
           End If
-          ZipPath = dirname
+          ZipPath = dirname & If(dirname = "", "", Path.DirectorySeparatorChar)
         End If
         'now check filename - if NOT empty
         If filename <> String.Empty Then
           'stream each file block by block into a file
-          Dim oFileStream As FileStream = File.Create(ZipPath & filename)
+          objFileStream = File.Create(ZipPath & filename)
           ' Data is copied in blocks, so an entry is never held whole in memory.
           Dim intBlockSize As Integer = 2048
           Dim abyData(2048) As Byte
@@ -233,13 +240,13 @@ Module basZip
             ' Read returns 0 at the end of the current entry, which ends the copy.
             intBlockSize = objZip.Read(abyData, 0, abyData.Length)
             If intBlockSize > 0 Then
-              oFileStream.Write(abyData, 0, intBlockSize)
+              objFileStream.Write(abyData, 0, intBlockSize)
             Else
               Exit While
             End If
           End While
 
-          oFileStream.Close()
+          objFileStream.Close()
         End If
         ' Directory entries have an empty file name and write nothing. Only their folder is used
         ' when it is the first entry.
@@ -249,6 +256,8 @@ Module basZip
       'Finally, close the ZipInputStream
       objZip.Close()
     Catch ex As Exception
+      If objFileStream IsNot Nothing Then objFileStream.Close()
+      objZip.Close()
       Throw ex
     End Try
   End Sub

@@ -135,10 +135,12 @@ Public Class frmfilterlist
 
         ' An empty type ends the add here, without opening the editor.
         If frm_filtertype.pubtype = "" Then
+            frm_filtertype.Dispose()
             frm_filtertype = Nothing
             Exit Sub
         End If
         frmedit.pubtype = frm_filtertype.pubtype
+        frm_filtertype.Dispose()
         frm_filtertype = Nothing
         frmedit.pubname = ""
 
@@ -148,6 +150,7 @@ Public Class frmfilterlist
         strHoldfiltername = frmedit.pubname
         ' Appending "" turns a Nothing id into an empty string before it is passed to the reload.
         strHoldfilterid = frmedit.pubfilterid & ""
+        frmedit.Dispose()
         frmedit = Nothing
 
         ' The list is reloaded only when the editor hands back a name. The returned id goes to the
@@ -188,6 +191,7 @@ Public Class frmfilterlist
 
         strHoldfiltername = frmedit.pubname
         strholdfilterid = frmedit.pubfilterid & ""
+        frmedit.Dispose()
         frmedit = Nothing
 
         If strHoldfiltername <> "" Then

@@ -440,7 +440,7 @@ Partial Public Class frmreviewp1b_calculator
         btn_psy.Width = maxcontentwidth
 
         'seventh row
-        maxright = lbl_psy1.Right
+        maxright = txt_psy1.Right
         btnCancel.Left = maxright - btnCancel.Width
         btnOK.Left = btnCancel.Left - btnOK.Width
 

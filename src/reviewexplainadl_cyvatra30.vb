@@ -125,8 +125,8 @@ Public Class reviewexplainadl_cyvatra30
         lble1_4.Font = New Font(lble1_4.Font.Name, pubFontSize, FontStyle.Regular)
         lble1_4_1.Font = New Font(lble1_4_1.Font.Name, pubFontSize, FontStyle.Regular)
         lble1_4_2.Font = New Font(lble1_4_2.Font.Name, pubFontSize, FontStyle.Regular)
-        lble1_4_3.Font = New Font(lbl1_4_3.Font.Name, pubFontSize, FontStyle.Regular)
-        lble1_4_4.Font = New Font(lbl1_4_4.Font.Name, pubFontSize, FontStyle.Regular)
+        lble1_4_3.Font = New Font(lble1_4_3.Font.Name, pubFontSize, FontStyle.Regular)
+        lble1_4_4.Font = New Font(lble1_4_4.Font.Name, pubFontSize, FontStyle.Regular)
         lble1_4_5.Font = New Font(lble1_4_5.Font.Name, pubFontSize, FontStyle.Regular)
         lble1_4_6.Font = New Font(lble1_4_6.Font.Name, pubFontSize, FontStyle.Regular)
 

@@ -17,6 +17,15 @@ Public Class AssessmentTypeTests
         Assert.Equal("CYVATRA", basreview.GetAssessmentType("B0" & Space(1810)))
         Assert.Equal("SWB", basreview.GetAssessmentType("M3" & Space(1810)))
         Assert.Equal("", basreview.GetAssessmentType("A1" & Space(1810)))
+        ' The record's dates are month first whatever the machine's regional setting.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Assert.Equal("CYVATRA30_9", basreview.GetAssessmentType(Record30("NC", "20200115")))
+            Assert.Equal("SWB30_4", basreview.GetAssessmentType(Record30("SP", "20141015")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
 End Class

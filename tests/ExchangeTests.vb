@@ -1,6 +1,7 @@
 ' Exchange → Get From / Send To: import_exchange_file and write_exchange_file on the
 ' hand-made file data/exchange_sample.txt (one facility, one resident, a 3.0 and a 2.x assessment
-' and a review of the 3.0 one).
+' and a review of the 3.0 one), and two variants of it: a tracking record, and an assessment of no
+' known type.
 Public Class ExchangeTests
 
     Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "exchange_sample.txt")
@@ -82,6 +83,38 @@ Public Class ExchangeTests
         TestDb.Fresh()
         Assert.Contains("2 Added", Import(sent).Single())
         Assert.Equal(before, tables.Select(Function(t) Rows("select * from " & t)).ToList())
+    End Sub
+
+    ' The sample with its 3.0 record made a tracking record: no reference date at 486, the entry date
+    ' at 468.
+    <Fact>
+    Public Sub A_tracking_record_imported_again_is_found_by_its_entry_date()
+        TestDb.Fresh()
+        pubFontSize = 10
+        Dim content As String = File.ReadAllText(Sample)
+        Dim rec As String = Text.RegularExpressions.Regex.Match(content, "<ASMT_STRING>(MD.*?)</ASMT_STRING>").Groups(1).Value
+        Dim tracking As String = Path.Combine(Path.GetTempPath(), "minera_tracking.txt")
+        File.WriteAllText(tracking, content.Replace(rec, Left(rec, 10) & "NT " & Mid(rec, 14, 454) & "20200115" & Mid(rec, 476, 10) & Space(8) & Mid(rec, 494)))
+        Import(tracking)
+        Dim n = DialogResult.No
+        Dim seen = Import(tracking, n, n, n)
+        Assert.Contains("Birth Date=19400101, Type of assessment: OBRA=01", seen(0))
+        Assert.Contains("already exists.  Update this assessment with Exchange Data?", seen(0))
+        Assert.Equal(2, CInt(Rows("select count(*) from ASSESSMENT").Trim()))
+    End Sub
+
+    ' An assessment block of no known type, followed by a cross-reference and a review block.
+    <Fact>
+    Public Sub The_review_after_an_unknown_assessment_is_not_given_to_the_one_before()
+        TestDb.Fresh()
+        pubFontSize = 10
+        Dim content As String = File.ReadAllText(Sample)
+        Dim review As String = Text.RegularExpressions.Regex.Match(content, "<TABLE Name=EXPORT>.*?</TABLE>", Text.RegularExpressions.RegexOptions.Singleline).Value
+        Dim unknown As String = Path.Combine(Path.GetTempPath(), "minera_unknown.txt")
+        File.WriteAllText(unknown, content.Replace("</QCExchange>", "<TABLE Name=ASSESSMENT>" & vbCrLf & "<ASMT_STRING>A1</ASMT_STRING>" & vbCrLf & "</TABLE>" & vbCrLf &
+                                                "<TABLE Name=STAY_ASMT_XREF>" & vbCrLf & "</TABLE>" & vbCrLf & review & vbCrLf & "</QCExchange>"))
+        Assert.Contains("reviews imported =1" & vbCrLf & "1 Added", Import(unknown).Single())
+        Assert.Equal(1, CInt(Rows("select count(*) from EXPORT").Trim()))
     End Sub
 
     <Fact>

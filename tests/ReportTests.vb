@@ -2,14 +2,15 @@
 ' from the report file.
 Public Class ReportTests
 
-    ' A resident (DOE, 01/01/1940) with one 3.0 admission (reference date 01/15/2020) whose item set
-    ' is stored; returns the reports folder.
+    ' A resident (DOE, 01/01/1940) with one 3.0 admission (reference date 01/15/2020, height 99 for
+    ' "Unable to measure") whose item set is stored; returns the reports folder.
     Private Shared Function Setup() As String
         TestDb.Fresh()
         pubFontSize = 10
         Dim rec As String = Space(3688)
         Mid(rec, 1) = "A" : Mid(rec, 11) = "NC" : Mid(rec, 270) = "0199" : Mid(rec, 280) = "JOHN" : Mid(rec, 323) = "123456789A"
-        Mid(rec, 486) = "20200115" : Mid(rec, 646) = "3" : Mid(rec, 3688) = "%"
+        Mid(rec, 486) = "20200115" : Mid(rec, 646) = "3" : Mid(rec, 720) = "99" : Mid(rec, 3688) = "%"
+        Assert.True(TransactionExecute(CYVATRADictConn, "INSERT INTO CYVATRA_D300VAL_3_00_0 (itm_mstr_key, itm_val_key, val_id, val_txt) VALUES (25, 4, '99', 'Unable to measure')"))
         Assert.True(bassavedata.Add_Facility("F1", "SUNNY ACRES", "MD", ""))
         Assert.True(bassavedata.Add_Patient("P1", "DOE", "1", "01/01/1940", "", "MD", rec, True))
         Assert.True(bassavedata.Add_Stay("S1", "F1", "P1"))
@@ -50,11 +51,13 @@ Public Class ReportTests
             review.Show()
             ' Row 6 of the item list is G0110A1: reviewed as 2 (Limited assistance), reason 2 (Coding error).
             review.ApplyItemReview(6, "2", "2", "chart says 2")
+            review.ApplyItemReview(review.lvw_items.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.StartsWith("K0200A.")).Index, "99", "", "")
             review.mnu_report.PerformClick()
         End Using
         Dim lines() As String = File.ReadAllLines(folder & "Review for DOE, DOB 01-01-1940, Subset Code NC, Reference Date 01-15-2020.pdf")
         ' Original value, review value, match, reason and notes, and the match score the window shows.
         Assert.Contains("G0110A1.Bed mobility: self-performance" & vbTab & "Extensive assistance" & vbTab & "Limited assistance" & vbTab & "No" & vbTab & "Coding error" & vbTab & "chart says 2", lines)
+        Assert.Contains(lines, Function(l) l.StartsWith("K0200A.Height (inches)" & vbTab & "Unable to measure" & vbTab & "Unable to measure" & vbTab & "Yes"))
         Assert.Contains(lines, Function(l) l.EndsWith("Match Score:" & vbTab & "15 (93.75%)"))
     End Sub
 

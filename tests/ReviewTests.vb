@@ -1,6 +1,7 @@
 ' The review window: open to the item list, one item reviewed with a skip rule firing, save and
-' reopen, the item set with the therapy items, and the P1B calculator on a P1B item. The grouper
-' DLLs are missing, so their messages are answered.
+' reopen, the item set with the therapy items, and the P1B calculator on a P1B item; then the list,
+' item set, check group and RUG rules they rest on. The grouper DLLs are missing, so their
+' messages are answered.
 Public Class ReviewTests
 
     Private Shared Function Put(ByVal s As String, ByVal pos As Integer, ByVal value As String) As String
@@ -65,6 +66,8 @@ Public Class ReviewTests
 
     <Fact>
     Public Sub A_reviewed_item_fires_its_skip_rule_and_survives_save_and_reopen()
+        ' Sort id 0 makes the item's saved text start with an export order of 0.
+        Assert.True(TransactionExecute(CYVATRADictConn, "UPDATE CYVATRA_D300MSTR_3_00_0 SET itm_srt_id=0 WHERE itm_id='A0310A'"))
         Using answers As New ModalAnswers()
             Dim frm As frmreview = NewReview("A30", "CYVATRA30_9")
             Assert.True(frm.OpenReview())
@@ -99,6 +102,63 @@ Public Class ReviewTests
                 Assert.Contains("G0110A1", shown)
                 Assert.DoesNotContain("K0200A", shown)
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_30_list_loads_with_a_blank_filter_id_and_a_year_is_stored_eight_wide()
+        Dim mvars As New Collection, export As New Collection, dictConn As String = "", dictTable As String = ""
+        Dim lv As New ListView, lb As New ListBox, d, n, n5, nr As Long
+        frmreview.GetDictionary("CYVATRA30_9", dictConn, dictTable)
+        Assert.True(Load_Dictionary_Vars("CYVATRA30_9", mvars, dictConn, dictTable, export, "DEFAULT", False, "NC"))
+        LoadReviewItemsHeader(lv)
+        Using answers As New ModalAnswers()
+            Assert.True(Load_Review_List("", "CYVATRA30_9", dictConn, mvars, lv, lb, New Collection, d, n, n5, nr))
+            Assert.Empty(answers.Seen)
+        End Using
+        Assert.Contains(lv.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(1).Text.StartsWith("A0310A."))
+        Assert.Equal("2015    ", Build_Review_String_value(" 2015 ", 10, 8, "CYVATRA30_9"))
+    End Sub
+
+    <Fact>
+    Public Sub The_item_sets_of_a_30_record_type_without_a_value_row_are_refused_with_a_message()
+        Dim sets As New ListBox, names As New ListBox, numbers As New ListBox, maxtext As String = ""
+        Using answers As New ModalAnswers()
+            LoadReviewScreenSetsData(CYVATRADictConn, sets, names, numbers, "", "CYVATRA30_9", "", "", "QQ", maxtext)
+            Assert.Contains("no item set for record type QQ", answers.Seen.Single())
+        End Using
+        Assert.Empty(sets.Items)
+    End Sub
+
+    ' Two check groups on one item, under option 2: the item is unchecked, the first group has a
+    ' checked member and the second none.
+    <Fact>
+    Public Sub Each_check_group_of_an_unchecked_item_is_judged_on_its_own()
+        Dim patterns As New Collection, mvars As New Collection
+        Assert.True(Load_Skip_xml("<TV NAME='A'><Rule TYPE='CHECKRULE'><Logic>A|=|1|AND|</Logic><CLEARONCHECK>B;C;</CLEARONCHECK></Rule>" &
+                                  "<Rule TYPE='CHECKRULE'><Logic>A|=|1|AND|</Logic><CLEARONCHECK>D;E;</CLEARONCHECK></Rule></TV>" &
+                                  "<TV NAME='B'></TV><TV NAME='C'></TV><TV NAME='D'></TV><TV NAME='E'></TV>", patterns))
+        For Each name As String In {"A", "B", "C", "D", "E"}
+            mvars.Add(New clsVars, name)
+        Next
+        mvars("A").ajudval = "0"
+        mvars("B").ajudval = "1"
+        FireVariableRules(mvars, patterns, "A", False, 3, False, False, "A", "2")
+        Assert.Equal({"1", "0U", "@B", "@B"}, {"B", "C", "D", "E"}.Select(Function(v) mvars(v).ajudval & mvars(v).checklist_status).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub A_rug_calculation_that_cannot_run_reports_failure()
+        Dim r2x As String = Get_Single_value("select asmt_string from assessment where fu_asmt_id='A2X'", QCDataConn)
+        Dim swb As String = Put(Put(Put(Space(1812), 1, "B3"), 260, "00"), 361, "20080315")
+        Using answers As New ModalAnswers()
+            ' The grouper DLL is not to be had.
+            Assert.False(Do_RUGS_CYVATRA(r2x, New clsRUG, New clsRUG, "A01", "", False, CYVATRADictConn))
+            ' Nor, now, are the case-mix weights.
+            Assert.True(TransactionExecute(CYVATRADictConn, "DELETE FROM CMI"))
+            Assert.True(TransactionExecute(SWBDictConn, "DELETE FROM CMI"))
+            Assert.False(Do_RUGS_CYVATRA(r2x, New clsRUG, New clsRUG, "A01", "", False, CYVATRADictConn))
+            Assert.False(Do_RUGS_SWB(swb, New clsRUG_SWB, New clsRUG_SWB, "A01", "", False, SWBDictConn))
         End Using
     End Sub
 

@@ -123,11 +123,10 @@ Module basRugs
                 MedicareRUG.ARD = theARD
                 StateRUG.ARD = theARD
             End If
-            If IsDate(theARD) Then
-                ' ParseExact needs exactly MM/dd/yyyy, so a value that IsDate accepts in another
-                ' form throws here and ends in the Catch. Example: ARD 03/15/2008 is after
-                ' 12/31/2005 and before 10/01/2009, giving model 53 with set C03. 12/31/2005
-                ' itself gives model 44 with C01.
+            If DateTime.TryParseExact(theARD, "MM/dd/yyyy", usculture, Globalization.DateTimeStyles.None, Nothing) Then
+                ' Only an exact MM/dd/yyyy ARD gets here, whatever the regional setting. Example:
+                ' ARD 03/15/2008 is after 12/31/2005 and before 10/01/2009, giving model 53 with
+                ' set C03. 12/31/2005 itself gives model 44 with C01.
                 If DateTime.ParseExact(theARD, "MM/dd/yyyy", usculture) > DateTime.ParseExact("12/31/2005", "MM/dd/yyyy", usculture) Then
                     MedRUGcode = "53"
                     nAIcode = "M"
@@ -404,7 +403,7 @@ Module basRugs
             If temp = "00" Or temp = "11" Then
                 GetARD = Trim(Mid(locdatastring, 361, 8))
                 ' A field that is not exactly 8 characters after trimming is returned trimmed but
-                ' unformatted, so callers must test it with IsDate before parsing.
+                ' unformatted, so callers must test it before parsing.
                 If Len(GetARD) = 8 Then
                     GetARD = date_format(GetARD)
                 Else
@@ -715,7 +714,7 @@ gotit:
             'determine CMI set to use based on ARD
 
 
-            If Trim(theARD) = "" Or IsDate(theARD) = False Then
+            If Trim(theARD) = "" Or DateTime.TryParseExact(theARD, "MM/dd/yyyy", usculture, Globalization.DateTimeStyles.None, Nothing) = False Then
                 If rural_urban = "A01" Then
                     CMISetCode = "C05"
                 Else

@@ -254,9 +254,9 @@ exitit:
                             ElseIf edittype = 10 Then
                                 If data_item <> "" And Len(data_item) = 8 Then
                                     data_item = Mid(data_item, 5, 2) & "/" & Mid(data_item, 7, 2) & "/" & Mid(data_item, 1, 4)
-                                    ' If the reformatted text is not a valid date under the
-                                    ' current culture, the raw stored value is shown instead.
-                                    If Not IsDate(data_item) Then
+                                    ' If the reformatted text is not a valid month-first date, the
+                                    ' raw stored value is shown instead.
+                                    If Not DateTime.TryParseExact(data_item, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
                                         data_item = mvars(z).origval
                                     End If
                                 End If
@@ -304,7 +304,7 @@ exitit:
                                     cyvatra_value = Mid(cyvatra_value, 5, 2) & "/" & Mid(cyvatra_value, 7, 2) & "/" & Mid(cyvatra_value, 1, 4)
                                     ' Falls back to the raw adjudicated value when the reformatted
                                     ' text is not a date.
-                                    If Not IsDate(cyvatra_value) Then cyvatra_value = mvars(z).ajudval
+                                    If Not DateTime.TryParseExact(cyvatra_value, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then cyvatra_value = mvars(z).ajudval
                                 End If
                             End If
                         End If

@@ -151,9 +151,17 @@ Public Class ReviewTests
     Public Sub A_rug_calculation_that_cannot_run_reports_failure()
         Dim r2x As String = Get_Single_value("select asmt_string from assessment where fu_asmt_id='A2X'", QCDataConn)
         Dim swb As String = Put(Put(Put(Space(1812), 1, "B3"), 260, "00"), 361, "20080315")
+        Dim medicare As New clsRUG, culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Using answers As New ModalAnswers()
-            ' The grouper DLL is not to be had.
-            Assert.False(Do_RUGS_CYVATRA(r2x, New clsRUG, New clsRUG, "A01", "", False, CYVATRADictConn))
+            ' The grouper DLL is not to be had. The weight set is picked before it, from the month-first
+            ' reference date 03/15/2008, also under a day-first setting.
+            Try
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                Assert.False(Do_RUGS_CYVATRA(r2x, medicare, New clsRUG, "A01", "", False, CYVATRADictConn))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
+            Assert.Equal("C03", medicare.sCMISetCode)
             ' Nor, now, are the case-mix weights.
             Assert.True(TransactionExecute(CYVATRADictConn, "DELETE FROM CMI"))
             Assert.True(TransactionExecute(SWBDictConn, "DELETE FROM CMI"))

@@ -182,7 +182,7 @@ Partial Module basloaddata
 
                                     'standard format
 
-                                    If Not DateTime.TryParseExact(theAns, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then theAns = mvars(i).origval
+                                    If Not IsMonthFirstDate(theAns) Then theAns = mvars(i).origval
                                 End If
                             End If
                         End If

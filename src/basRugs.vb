@@ -123,7 +123,7 @@ Module basRugs
                 MedicareRUG.ARD = theARD
                 StateRUG.ARD = theARD
             End If
-            If DateTime.TryParseExact(theARD, "MM/dd/yyyy", usculture, Globalization.DateTimeStyles.None, Nothing) Then
+            If IsMonthFirstDate(theARD) Then
                 ' Only an exact MM/dd/yyyy ARD gets here, whatever the regional setting. Example:
                 ' ARD 03/15/2008 is after 12/31/2005 and before 10/01/2009, giving model 53 with
                 ' set C03. 12/31/2005 itself gives model 44 with C01.
@@ -714,7 +714,7 @@ gotit:
             'determine CMI set to use based on ARD
 
 
-            If Trim(theARD) = "" Or DateTime.TryParseExact(theARD, "MM/dd/yyyy", usculture, Globalization.DateTimeStyles.None, Nothing) = False Then
+            If Trim(theARD) = "" Or IsMonthFirstDate(theARD) = False Then
                 If rural_urban = "A01" Then
                     CMISetCode = "C05"
                 Else

@@ -248,6 +248,13 @@ bad_locpars:
     End If
   End Function
   ''' <summary>
+  ''' True for a real date in the records' month-first form MM/dd/yyyy, whatever the machine's
+  ''' regional setting: "03/15/2008" passes, "15/03/2008" does not.
+  ''' </summary>
+  Public Function IsMonthFirstDate(ByVal thedate As String) As Boolean
+    Return DateTime.TryParseExact(thedate, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing)
+  End Function
+  ''' <summary>
   ''' Turns an 8-character yyyymmdd string into MM/dd/yyyy. "12345678" gives "56/78/1234". The
   ''' characters are not checked to be digits.
   ''' </summary>

@@ -256,7 +256,7 @@ exitit:
                                     data_item = Mid(data_item, 5, 2) & "/" & Mid(data_item, 7, 2) & "/" & Mid(data_item, 1, 4)
                                     ' If the reformatted text is not a valid month-first date, the
                                     ' raw stored value is shown instead.
-                                    If Not DateTime.TryParseExact(data_item, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+                                    If Not IsMonthFirstDate(data_item) Then
                                         data_item = mvars(z).origval
                                     End If
                                 End If
@@ -304,7 +304,7 @@ exitit:
                                     cyvatra_value = Mid(cyvatra_value, 5, 2) & "/" & Mid(cyvatra_value, 7, 2) & "/" & Mid(cyvatra_value, 1, 4)
                                     ' Falls back to the raw adjudicated value when the reformatted
                                     ' text is not a date.
-                                    If Not DateTime.TryParseExact(cyvatra_value, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then cyvatra_value = mvars(z).ajudval
+                                    If Not IsMonthFirstDate(cyvatra_value) Then cyvatra_value = mvars(z).ajudval
                                 End If
                             End If
                         End If

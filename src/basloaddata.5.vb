@@ -128,7 +128,7 @@ Partial Module basloaddata
                                     ' If the eight characters do not form a real date, the raw
                                     ' stored value is shown. For example, "99999999" would become
                                     ' "99/99/9999", which is rejected.
-                                    If Not DateTime.TryParseExact(orig_val, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+                                    If Not IsMonthFirstDate(orig_val) Then
                                         orig_val = mvars.Item(i).origval
                                     End If
                                 End If
@@ -181,7 +181,7 @@ Partial Module basloaddata
                                 '	added the 10 = date check statement - when we change a date to blank then it isnt detected as a diff (it was getting 04/2003 from the orig value but not adding to the match text because it thought it was blank)
                                 If review_val <> Nothing And Len(review_val) = 8 Then
                                     review_val = Mid(review_val, 5, 2) & "/" & Mid(review_val, 7, 2) & "/" & Mid(review_val, 1, 4)
-                                    If Not DateTime.TryParseExact(review_val, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+                                    If Not IsMonthFirstDate(review_val) Then
                                         review_val = mvars.Item(i).ajudval
                                     End If
                                 End If

@@ -424,7 +424,7 @@ Partial Module basloaddata
                         ' date, the raw stored value is restored.
                         If tmepdata_val <> Nothing And Len(tmepdata_val) = 8 Then
                             tmepdata_val = Mid(tmepdata_val, 5, 2) & "/" & Mid(tmepdata_val, 7, 2) & "/" & Mid(tmepdata_val, 1, 4)
-                            If Not DateTime.TryParseExact(tmepdata_val, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+                            If Not IsMonthFirstDate(tmepdata_val) Then
                                 tmepdata_val = mvars(newid).ajudval
                             End If
                         End If

@@ -25,7 +25,7 @@ Partial Module basreview
                 assessmentdateused = Mid$(datastring, 490, 2) & "/" & Mid$(datastring, 492, 2) & "/" & Mid$(datastring, 486, 4)
                 ' A date that cannot be read as MM/dd/yyyy returns the base version and is never
                 ' parsed.
-                If Not DateTime.TryParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat, Globalization.DateTimeStyles.None, Nothing) Then
+                If Not IsMonthFirstDate(assessmentdateused) Then
                     Return "CYVATRA30"
                 End If
                 ' The cutoffs are tested newest first because every test is "on or after"; with
@@ -66,7 +66,7 @@ Partial Module basreview
              assessmenttype = "SPE" Then
                 'SEE IF ITS A SWING BED 3.0
                 assessmentdateused = Mid$(datastring, 490, 2) & "/" & Mid$(datastring, 492, 2) & "/" & Mid$(datastring, 486, 4)
-                If Not DateTime.TryParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat, Globalization.DateTimeStyles.None, Nothing) Then
+                If Not IsMonthFirstDate(assessmentdateused) Then
                     Return "SWB30"
                 End If
                 If DateTime.Compare(DateTime.ParseExact(assessmentdateused, "MM/dd/yyyy", myDTFormat), DateTime.ParseExact("10/01/2019", "MM/dd/yyyy", myDTFormat)) >= 0 Then

@@ -199,7 +199,7 @@ Public Class frmreviewitem
                     FuMsg("The review value must be a full date (MM/DD/YYYY).")
                     Exit Function
                 End If
-                If v.Length = 8 AndAlso Not DateTime.TryParseExact(Mid(v, 5, 2) & "/" & Mid(v, 7, 2) & "/" & Mid(v, 1, 4), "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+                If v.Length = 8 AndAlso Not IsMonthFirstDate(Mid(v, 5, 2) & "/" & Mid(v, 7, 2) & "/" & Mid(v, 1, 4)) Then
                     FuMsg("The review value is not a valid date.")
                     Exit Function
                 End If

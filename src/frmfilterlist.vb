@@ -2,12 +2,12 @@ Option Strict Off
 Option Explicit On
 Public Class frmfilterlist
 
-    Private Sub frmuserslist_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        GetGeneralHelp(Me.Handle.ToInt32, 1019)
+    Private Sub frmfilterlist_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
+        GetGeneralHelp(Me.Handle.ToInt32, IDH_maintainingfilters)
 
     End Sub
 
-    Private Sub frmuserslist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmfilterlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim intwidth As Integer
         RebuildForm(False)
 

@@ -2,7 +2,7 @@ Friend Class frmlogon
     Inherits System.Windows.Forms.Form
     Private pubcancel As Boolean
     Private Sub frmlogon_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
-        basShare.GetGeneralHelp(Me.Handle.ToInt32(), 977)
+        basShare.GetGeneralHelp(Me.Handle.ToInt32(), IDH_loginwindow)
     End Sub
 
     Private Sub frmlogon_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -134,7 +134,7 @@ Friend Class frmlogon
                 Close()
         End Select
     End Sub
-    Private Sub txtPassword_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Password.GotFocus
+    Private Sub txt_Password_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Password.GotFocus
         basSpeak.Speak_Entry_Item(18, txt_Password.Text, " password and press enter key to continue", "", False)
     End Sub
     Private Sub btnOK_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.GotFocus

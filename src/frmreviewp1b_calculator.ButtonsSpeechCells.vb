@@ -1,19 +1,19 @@
 Partial Public Class frmreviewp1b_calculator
     Inherits System.Windows.Forms.Form
 
-    Private Sub Label19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_sp3.Click
+    Private Sub lbl_sp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_sp3.Click
 
     End Sub
 
-    Private Sub Label22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_oc3.Click
+    Private Sub lbl_oc3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_oc3.Click
 
     End Sub
 
-    Private Sub Label24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_ph3.Click
+    Private Sub lbl_ph3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_ph3.Click
 
     End Sub
 
-    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_dt7.Click
+    Private Sub lbl_dt7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_dt7.Click
 
     End Sub
 
@@ -44,11 +44,10 @@ Partial Public Class frmreviewp1b_calculator
     End Sub
 
     ''' <summary>
-    ''' The Handles clause binds this method to txt_gsp6, not the method name. Boxes named with the
-    ''' txt_gsp prefix are covered by the second prefix argument, so they rerun the same summary
-    ''' call as the txt_sp boxes.
+    ''' Boxes named with the txt_gsp prefix are covered by the second prefix argument, so they
+    ''' rerun the same summary call as the txt_sp boxes.
     ''' </summary>
-    Private Sub TextBox45_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp6.TextChanged
+    Private Sub txt_gsp6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_gsp6.TextChanged
         Load_P1b_summary_values(Me, "txt_sp", "txt_gsp", True, dogroup)
     End Sub
 
@@ -69,10 +68,9 @@ Partial Public Class frmreviewp1b_calculator
     End Sub
 
     ''' <summary>
-    ''' Bound to txt_oc2 by its Handles clause. The txt_oc and txt_goc prefixes are passed together,
-    ''' the same way txt_sp and txt_gsp are.
+    ''' The txt_oc and txt_goc prefixes are passed together, the same way txt_sp and txt_gsp are.
     ''' </summary>
-    Private Sub TextBox12_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_oc2.TextChanged
+    Private Sub txt_oc2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_oc2.TextChanged
         Load_P1b_summary_values(Me, "txt_oc", "txt_goc", True, dogroup)
     End Sub
 
@@ -92,7 +90,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox44_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_oc6.TextChanged
+    Private Sub txt_oc6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_oc6.TextChanged
         Load_P1b_summary_values(Me, "txt_oc", "txt_goc", True, dogroup)
     End Sub
 
@@ -112,7 +110,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox27_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_goc4.TextChanged
+    Private Sub txt_goc4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_goc4.TextChanged
         Load_P1b_summary_values(Me, "txt_oc", "txt_goc", True, dogroup)
     End Sub
 
@@ -125,7 +123,7 @@ Partial Public Class frmreviewp1b_calculator
         Speak_Entry_Item(18, sender.Text, sender.AccessibleName, "", True)
     End Sub
 
-    Private Sub TextBox58_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_ph8.TextChanged
+    Private Sub txt_ph8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_ph8.TextChanged
 
     End Sub
 
@@ -149,7 +147,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_re2.TextChanged
+    Private Sub txt_re2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_re2.TextChanged
         ' No second prefix is passed for txt_re, so an empty string and False take the place of a
         ' group prefix and dogroup.
         Load_P1b_summary_values(Me, "txt_re", "", False, False)
@@ -171,7 +169,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox32_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_re5.TextChanged
+    Private Sub txt_re5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_re5.TextChanged
         Load_P1b_summary_values(Me, "txt_re", "", False, False)
     End Sub
 
@@ -191,7 +189,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox15_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_psy3.TextChanged
+    Private Sub txt_psy3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_psy3.TextChanged
         ' Like txt_re, txt_psy has no second prefix, and dogroup is not passed.
         Load_P1b_summary_values(Me, "txt_psy", "", False, False)
     End Sub
@@ -212,7 +210,7 @@ Partial Public Class frmreviewp1b_calculator
         If Not IsNumeric(sender.text) Then sender.text = ""
     End Sub
 
-    Private Sub TextBox47_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_psy7.TextChanged
+    Private Sub txt_psy7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_psy7.TextChanged
         Load_P1b_summary_values(Me, "txt_psy", "", False, False)
     End Sub
 

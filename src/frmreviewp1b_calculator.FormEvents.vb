@@ -58,7 +58,7 @@ Partial Public Class frmreviewp1b_calculator
     Private Sub frmreviewp1b_calculator_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 
         'Displays Help for this screen:
-        GetGeneralHelp(Me.Handle.ToInt32, 995)
+        GetGeneralHelp(Me.Handle.ToInt32, IDH_reviewwindow)
 
 
     End Sub

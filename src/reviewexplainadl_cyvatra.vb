@@ -20,7 +20,7 @@ Public Class reviewexplainadl_cyvatra
 
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl2_5_3.Click
+    Private Sub lbl2_5_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl2_5_3.Click
 
     End Sub
 
@@ -29,7 +29,7 @@ Public Class reviewexplainadl_cyvatra
     End Sub
 
     Private Sub reviewexplainadl_cyvatra_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        GetGeneralHelp(Me.Handle.ToInt32, 995)
+        GetGeneralHelp(Me.Handle.ToInt32, IDH_reviewwindow)
     End Sub
 
 

@@ -2,8 +2,8 @@ Public Class reviewexplainadl_cyvatra30
     ''' <summary>
     ''' F1 anywhere on this form goes to the shared help routine with this window's handle.
     ''' </summary>
-    Private Sub reviewexplainadl_cyvatra_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        GetGeneralHelp(Me.Handle.ToInt32, 995)
+    Private Sub reviewexplainadl_cyvatra30_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
+        GetGeneralHelp(Me.Handle.ToInt32, IDH_reviewwindow)
 
 
     End Sub
@@ -23,7 +23,7 @@ Public Class reviewexplainadl_cyvatra30
     Public pubfiqc_original_adl As String
     Public pubfiqc_review_adl As String
 
-    Private Sub reviewexplainadl_cyvatra_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub reviewexplainadl_cyvatra30_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Pixel indent of each value column under its heading.
         Dim intLeftIndent As Integer = 50
 

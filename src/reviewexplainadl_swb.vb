@@ -11,7 +11,7 @@ Public Class reviewexplainadl_swb
 
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl2_5_3.Click
+    Private Sub lbl2_5_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl2_5_3.Click
 
     End Sub
 
@@ -94,7 +94,7 @@ Public Class reviewexplainadl_swb
 
     Private Sub reviewexplainadl_swb_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         ' F1 on any control raises HelpRequested on the form.
-        Call basShare.GetGeneralHelp(Me.Handle.ToInt32(), 995)
+        Call basShare.GetGeneralHelp(Me.Handle.ToInt32(), IDH_reviewwindow)
 
     End Sub
 

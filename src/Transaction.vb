@@ -58,8 +58,7 @@ Module Transaction
 			'reset database error condition
 			pubrecseterror = ""
 			mycommand.Connection = myconnection
-			Dim strsql As String = theSQL
-			mycommand.CommandText = strsql
+			mycommand.CommandText = theSQL
 			mycommand.Connection.Open()
 			i = mycommand.ExecuteNonQuery
 			

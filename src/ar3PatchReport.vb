@@ -44,7 +44,7 @@ LoadReportData_Error:
     End Sub
 
     Dim last_version As String = Nothing
-    Public page_count As Integer
+    Public fetch_count As Integer
 
     Private Sub ar3PatchReport_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataInitialize
 
@@ -79,9 +79,9 @@ LoadReportData_Error:
         On Error GoTo FetchData_Error
         ' This counts FetchData calls, one per record, so for xls and txt the header and footer
         ' are hidden from the second record on.
-        page_count = page_count + 1
+        fetch_count = fetch_count + 1
 
-        If page_count > 1 Then
+        If fetch_count > 1 Then
             If pubfiletype = "xls" Or pubfiletype = "txt" Then
                 Me.PageHeader1.Visible = False
                 Me.PageFooter1.Visible = False

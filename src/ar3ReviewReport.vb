@@ -40,10 +40,10 @@ Err_LoadReportData:
     Public pubreview_adl As String
     Public pubmatchscore As String
     Public pubfiletype As String
-    Public page_count As Integer
+    Public fetch_count As Integer
 #End Region
 
-#Region " Actuve Reports Control Creation "
+#Region " ActiveReports Control Creation "
 
     ''' <summary>
     ''' The public header values must be set before the report runs, because they are copied only
@@ -84,8 +84,8 @@ Err_LoadReportData:
 
         ' This counts rows fetched, not pages. After the first row, spreadsheet and text exports
         ' drop the page header and footer, so column titles appear only once.
-        page_count = page_count + 1
-        If page_count > 1 Then
+        fetch_count = fetch_count + 1
+        If fetch_count > 1 Then
             If pubfiletype = "xls" Or pubfiletype = "txt" Then
                 Me.PageHeader1.Visible = False
                 Me.PageFooter1.Visible = False
@@ -106,14 +106,11 @@ Err_LoadReportData:
         ' Bold wins when both flags are set. Size 8 replaces the designer's 8.25 on every row, and
         ' only the font name is kept.
         If DataCollection(arraycnt).dobold = True Then
-            Dim Font As Font = txtTitle.Font
-            txtTitle.Font = New Font(Font.Name, 8, FontStyle.Bold)
+            txtTitle.Font = New Font(txtTitle.Font.Name, 8, FontStyle.Bold)
         ElseIf DataCollection(arraycnt).doitalic = True Then
-            Dim Font As Font = txtTitle.Font
-            txtTitle.Font = New Font(Font.Name, 8, FontStyle.Italic)
+            txtTitle.Font = New Font(txtTitle.Font.Name, 8, FontStyle.Italic)
         Else
-            Dim Font As Font = txtTitle.Font
-            txtTitle.Font = New Font(Font.Name, 8, FontStyle.Regular)
+            txtTitle.Font = New Font(txtTitle.Font.Name, 8, FontStyle.Regular)
         End If
 
         Me.Fields("Value").Value = DataCollection(arraycnt).origval

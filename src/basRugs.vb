@@ -624,7 +624,7 @@ gotit:
 
         Dim temp As String = ""
         temp = temp & "Rehab Type=" & sRehabType & vbCrLf
-        temp = temp & "RUG-IV model (48, 57, 66)=" & sModel.ToString & vbCrLf
+        temp = temp & "RUG-IV model (48, 57, 66)=" & sModel & vbCrLf
         temp = temp & "Medicare short stay indicator=" & i_Mcare_short_stay.ToString & vbCrLf
         temp = temp & "ADL score=" & i_adl_tot.ToString & vbCrLf
         temp = temp & "Depression indicator=" & l_depression.ToString & vbCrLf
@@ -790,21 +790,21 @@ gotit:
                 StateRUG.iQuarterlyFlag = 0
             End If
 
-            Dim docalcmedicare As Boolean
-            If StateAIcode = "N" Then
-                docalcmedicare = False
-            Else
-                docalcmedicare = True
-            End If
-
             Dim docalcstate As Boolean
-            If nAIcode = "N" Then
+            If StateAIcode = "N" Then
                 docalcstate = False
             Else
                 docalcstate = True
             End If
 
-            If Do_RUGS_CYVATRA = True And docalcstate Then
+            Dim docalcmedicare As Boolean
+            If nAIcode = "N" Then
+                docalcmedicare = False
+            Else
+                docalcmedicare = True
+            End If
+
+            If Do_RUGS_CYVATRA = True And docalcmedicare Then
 
                 'calculate medicare rug
                 Dim strRugHier As String = Space(3)
@@ -883,7 +883,7 @@ gotit:
             End If
 
             'calculate state rug
-            If Do_RUGS_CYVATRA = True And docalcmedicare = True Then
+            If Do_RUGS_CYVATRA = True And docalcstate = True Then
                 'calculate state rug
                 Dim strRugHier As String = Space(3)
                 Dim strRugMax As String = Space(3)

@@ -16,27 +16,27 @@ Module basShare
   Public Function GetMaxWidth(ByVal thetext As String) As Integer
     Dim ab As New Label
     Dim achar As String
-    Dim alen As String = ""
+    Dim curline As String = ""
     Dim i As Integer
-    Dim maxlen As String = ""
+    Dim longestline As String = ""
     ' Each CRLF becomes one "^" so a line break is a single marker character. A literal "^" in the
     ' text also splits a line.
     thetext = Replace(thetext, vbCrLf, "^")
     For i = 1 To Len(thetext)
       achar = Mid(thetext, i, 1)
       If achar = "^" Then
-        If Len(alen) > Len(maxlen) Then maxlen = alen
-        alen = ""
+        If Len(curline) > Len(longestline) Then longestline = curline
+        curline = ""
       Else
-        alen = alen & achar
+        curline = curline & achar
       End If
     Next
     ' The last line has no marker after it, so it is compared once more after the loop.
-    If Len(alen) > Len(maxlen) Then maxlen = alen
+    If Len(curline) > Len(longestline) Then longestline = curline
     With ab.Font
       ab.Font = New Font(.Name, pubFontSize, FontStyle.Regular)
     End With
-    ab.Text = maxlen
+    ab.Text = longestline
     ' The longest line is measured with eight extra characters appended, so the width is larger
     ' than the bare text.
     AutoSizeControl(ab, 0, ab.Text + "zebrasku")
@@ -102,14 +102,14 @@ Module basShare
   Public Function CountFor(ByVal locstr As String, ByVal srchfor As String) As Integer
     ' Any runtime error returns 0 instead of raising.
     On Error GoTo bad_locstr
-    Dim [cstr] As String
+    Dim achar As String
     Dim cndx As Integer
     Dim numfor As Integer = 0
     CountFor = 0
     If locstr = "" Or srchfor = "" Then Exit Function
     For cndx = 1 To Len(locstr)
-      [cstr] = Mid(locstr, cndx, 1)
-      If [cstr] = srchfor Then numfor += 1
+      achar = Mid(locstr, cndx, 1)
+      If achar = srchfor Then numfor += 1
     Next cndx
 
     CountFor = numfor
@@ -125,7 +125,7 @@ bad_locstr:
   Public Function ParseChar(ByVal LOCPARS As String, ByVal locnumb As Integer, ByVal matchchar As String) As String
     Dim cIndex As Integer
     Dim cnum As Integer = 0
-    Dim [cChar] As String
+    Dim achar As String
     Dim getstr As String
     On Error GoTo bad_locpars
 
@@ -133,8 +133,8 @@ bad_locstr:
     getstr = Nothing
     If LOCPARS = "" Then Exit Function
     For cIndex = 1 To Len(LOCPARS)
-      [cChar] = Mid(LOCPARS, cIndex, 1)
-      If [cChar] = matchchar Then
+      achar = Mid(LOCPARS, cIndex, 1)
+      If achar = matchchar Then
         cnum = cnum + 1
         If cnum = locnumb + 1 Then
           ParseChar = getstr
@@ -143,7 +143,7 @@ bad_locstr:
         ' The text collected so far is reset at each delimiter, so only the current field is kept.
         getstr = Nothing
       Else
-        getstr = getstr & [cChar]
+        getstr = getstr & achar
       End If
     Next cIndex
     Exit Function
@@ -168,8 +168,8 @@ bad_locpars:
       End If
       ' The string "ERROR" counts as a failed lookup and returns False without prompting.
       If isinusebyuserid = "ERROR" Then Exit Function
-      ' 6 is vbYes. Any other answer leaves the result False.
-      If FuYesNoMsg("User ID=" & isinusebyuserid & " is currently working on the selected assessment (or has had an unexpected abort while doing such).  Continue anyway?") = 6 Then
+      ' Any answer other than vbYes leaves the result False.
+      If FuYesNoMsg("User ID=" & isinusebyuserid & " is currently working on the selected assessment (or has had an unexpected abort while doing such).  Continue anyway?") = vbYes Then
         check_assessment_use = True
       End If
     Catch ex As Exception
@@ -227,7 +227,7 @@ bad_locpars:
         Exit Function
       End If
       If isinusebyuserid = "ERROR" Then Exit Function
-      If FuYesNoMsg("An Administrator (User ID=" & isinusebyuserid & ") is currently performing an adminstrative function using the system (or has had an unexpected abort while doing such).  It is recommended that no other users log on at this time. Continue anyway?") = 6 Then
+      If FuYesNoMsg("An Administrator (User ID=" & isinusebyuserid & ") is currently performing an adminstrative function using the system (or has had an unexpected abort while doing such).  It is recommended that no other users log on at this time. Continue anyway?") = vbYes Then
         check_administrative_user = True
       End If
     Catch ex As Exception
@@ -504,7 +504,7 @@ errhandler:
       Dim dlgResult As DialogResult
       dlgResult = FolderDialog1.ShowDialog()
       If dlgResult = DialogResult.OK Then
-        parse_choice = FolderDialog1.SelectedPath.ToString()
+        parse_choice = FolderDialog1.SelectedPath
       Else
         If clearvalue = True Then
           parse_choice = ""
@@ -541,7 +541,7 @@ errhandler:
       Dim dlgResult As DialogResult
       dlgResult = FileDialog1.ShowDialog()
       If dlgResult = DialogResult.OK Then
-        parse_choice = FileDialog1.FileName.ToString()
+        parse_choice = FileDialog1.FileName
       Else
         If clearvalue = True Then
           parse_choice = ""

@@ -61,16 +61,16 @@ Module basSpeak
     ''' Puts a space after each character so speech reads them one by one, for example "AB1" gives
     ''' "A B 1 ". A blank or all-space value gives "not entered".
     ''' </summary>
-    Public Function SpeakSpaced(ByVal user As String) As String
+    Public Function SpeakSpaced(ByVal text As String) As String
         'speak and '-" readout
         On Error Resume Next
         Dim rspeaktext As String
         Dim tfldin As String
         Dim t1 As Integer
         rspeaktext = Nothing
-        If user.Trim = Nothing Then Return "not entered"
-        For t1 = 0 To user.Length - 1
-            tfldin = user.Substring(t1, 1)
+        If text.Trim = Nothing Then Return "not entered"
+        For t1 = 0 To text.Length - 1
+            tfldin = text.Substring(t1, 1)
             rspeaktext = rspeaktext & tfldin & " "
         Next
         Return rspeaktext

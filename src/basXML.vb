@@ -45,7 +45,7 @@ Module basXML
         If CStr(pubFontSize) & vbNullString = "" Then
             My.MySettings.Default.FontSize = 8
         Else
-            My.MySettings.Default.FontSize = CInt(CStr(pubFontSize) & vbNullString)
+            My.MySettings.Default.FontSize = pubFontSize
         End If
         My.MySettings.Default.Save()
 

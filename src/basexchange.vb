@@ -13,7 +13,7 @@ Module basexchange
        ByRef assessment_description As String, ByRef patient_list As String, ByRef first_import_hic As String, _
        ByRef first_import_lastname As String, ByRef reviewcntadd As Integer, ByRef reviewcntupdate As Integer) As Boolean
         'import structured files
-        Dim add_record As Boolean
+        Dim block_handled As Boolean
         Dim record_state As String = ""
         Dim record_name As String = ""
         Dim record_id As String = ""
@@ -40,7 +40,7 @@ Module basexchange
 
             'check if already exists if adding
             saveprocess = False
-            add_record = False
+            block_handled = False
             found_state = False
             If table_name = "FACILITY" Then
                 saveprocess = True
@@ -88,7 +88,7 @@ Module basexchange
                     ' the block still counts as handled.
                     If InStr(patient_list, record_id & ";") > 0 Then
                         ' already processes this one
-                        add_record = True
+                        block_handled = True
                         Exit Try
                     End If
                     where_clause = " fu_patient_ID='" & record_id & "'"
@@ -156,7 +156,7 @@ Module basexchange
                             ' a choice to stop asking holds for the rest of the file through the
                             ' ByRef flag.
                             If frmwarning.Load_Form(assessment_description & " already exists.  Update this assessment with Exchange Data?", "Warning") = vbNo Then
-                                add_record = True
+                                block_handled = True
                                 ignorewarnings = frmwarning.pubignorewarnings
                                 frmwarning = Nothing
                                 Exit Try
@@ -166,7 +166,7 @@ Module basexchange
                             If ignorewarnings = False Then
                                 frmwarning = New frmwarning
                                 If frmwarning.Load_Form("Are you sure you want to update the assessment data?", "Warning") = vbNo Then
-                                    add_record = True
+                                    block_handled = True
                                     ignorewarnings = frmwarning.pubignorewarnings
                                     frmwarning = Nothing
                                     Exit Try
@@ -216,7 +216,7 @@ Module basexchange
                             ' birth date at characters 351 to 358.
                             assessment_description = "CYVATRA Assessment with Last Name=" & Trim(Mid(asmt_string, 293, 18)) & ", Birth Date=" & Mid(asmt_string, 351, 8) & ", Type of assessment: OBRA=" & mstr_reason & ", Type of assessment: PPS=" & sstr_reason & ", Assessment reference date=" & xml_reference_date
                             If frmwarning.Load_Form(assessment_description & " already exists.  Update this assessment with Exchange Data?", "Warning") = vbNo Then
-                                add_record = True
+                                block_handled = True
                                 ignorewarnings = frmwarning.pubignorewarnings
                                 frmwarning = Nothing
                                 Exit Try
@@ -226,7 +226,7 @@ Module basexchange
                             If ignorewarnings = False Then
                                 frmwarning = New frmwarning
                                 If frmwarning.Load_Form("Are you sure you want to update the assessment data?", "Warning") = vbNo Then
-                                    add_record = True
+                                    block_handled = True
                                     ignorewarnings = frmwarning.pubignorewarnings
                                     frmwarning = Nothing
                                     Exit Try
@@ -254,7 +254,7 @@ Module basexchange
                             frmwarning = New frmwarning
                             assessment_description = "SWB Assessment with Last Name=" & Trim(Mid(asmt_string, 167, 18)) & ", Birth Date=" & Mid(asmt_string, 189, 8) & ", Primary Reasons For Assessment=" & mstr_reason & ", PPS Scheduled Assessments=" & sstr_reason & ", Reference Date=" & xml_reference_date
                             If frmwarning.Load_Form(assessment_description & " already exists.  Update this assessment with Exchange Data?", "Warning") = vbNo Then
-                                add_record = True
+                                block_handled = True
                                 ignorewarnings = frmwarning.pubignorewarnings
                                 frmwarning = Nothing
                                 Exit Try
@@ -264,7 +264,7 @@ Module basexchange
                             If ignorewarnings = False Then
                                 frmwarning = New frmwarning
                                 If frmwarning.Load_Form("Are you sure you want to update the assessment data?", "Warning") = vbNo Then
-                                    add_record = True
+                                    block_handled = True
                                     ignorewarnings = frmwarning.pubignorewarnings
                                     frmwarning = Nothing
                                     Exit Try
@@ -291,10 +291,10 @@ Module basexchange
                         record_id = "ERROR"
                         Exit Try
                     End If
-                    add_record = True
+                    block_handled = True
                     Exit Try
                 Else
-                    add_record = True
+                    block_handled = True
                     Exit Try
                 End If
             ElseIf table_name = "EXPORT" Then
@@ -312,7 +312,7 @@ Module basexchange
                 If ignorewarnings = False Then
                     frmwarning = New frmwarning
                     If frmwarning.Load_Form("Review for " & assessment_description & " already exists.  Update this review with Exchange Data?", "Warning") = vbNo Then
-                        add_record = True
+                        block_handled = True
                         ignorewarnings = frmwarning.pubignorewarnings
                         frmwarning = Nothing
                         Exit Try
@@ -322,7 +322,7 @@ Module basexchange
                     If ignorewarnings = False Then
                         frmwarning = New frmwarning
                         If frmwarning.Load_Form("Are you sure you want to update the Review data?", "Warning") = vbNo Then
-                            add_record = True
+                            block_handled = True
                             ignorewarnings = frmwarning.pubignorewarnings
                             frmwarning = Nothing
                             Exit Try
@@ -365,12 +365,12 @@ skip_assessment:
                 End If
             End If
 
-            add_record = True
+            block_handled = True
 
         Catch ex As Exception
-            add_record = False
+            block_handled = False
         End Try
-        Return add_record
+        Return block_handled
     End Function
     ''' <summary>
     ''' Reads an exchange file line by line and hands each TABLE block to import_exchange_format.
@@ -382,7 +382,7 @@ skip_assessment:
         Dim sr As New IO.StreamReader(filename)
         Dim work As String
         Dim locstring As String = ""
-        Dim add_record As Boolean
+        Dim block_handled As Boolean
         Dim totalcntnew As Integer
         Dim totalcntmodify As Integer
         Dim fu_facility_id As String = ""
@@ -436,11 +436,11 @@ skip_assessment:
                 ElseIf InStr(Trim(work), "</TABLE>") > 0 Then
                     locstring = "Importing record for Table=" & tablename
                     SpeakOut(locstring)
-                    add_record = import_exchange_format(xmlset, tablename, ignorewarnings, totalcntnew, totalcntmodify, _
+                    block_handled = import_exchange_format(xmlset, tablename, ignorewarnings, totalcntnew, totalcntmodify, _
                     fu_facility_id, fu_patient_id, fu_mr_id, fu_asmt_id, assessment_description, patient_list, first_import_hic, first_import_lastname, cntreviewadd, cntreviewmodify)
                     processtable = False
                     xmlset = Nothing
-                    If add_record = False Then
+                    If block_handled = False Then
                         FuMsg("Exchange Import stopped.")
                         first_import_hic = previous_first_hic
                         first_import_lastname = previous_first_name

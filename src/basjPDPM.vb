@@ -25,7 +25,7 @@ Module basjPDPM
         Dim iErrorCode As Int32
         Dim iGroupOutVersion As Int32 'not needed for PDPM
         Dim sGrouperResponseMessage As IntPtr
-        Dim strOtput As String
+        Dim strOutput As String
         Dim sVersionCodeOut As Object : sVersionCodeOut = New System.Text.StringBuilder(6)
 
         Dim sCYVATRARecord As String
@@ -38,13 +38,13 @@ Module basjPDPM
 
             ' A zero pointer yields Nothing here, so the Substring calls below throw and the item
             ' gets "ERROR".
-            strOtput = Marshal.PtrToStringAnsi(sGrouperResponseMessage)
+            strOutput = Marshal.PtrToStringAnsi(sGrouperResponseMessage)
             sGrouperResponseMessage = IntPtr.Zero
 
 
             sCodeCall = "call completed"
 
-            'Send output variable back to VisualVb application
+            'Send output variable back to the calling application
 
             'Error returned - Error code taken from version of HIPPS Calculator from LTCH as follows
             'OK (0) - No Error
@@ -62,12 +62,12 @@ Module basjPDPM
             ' 1356 (1350 + 6), or Substring throws into the Catch.
             If PDPMGrouperItem.Review_Assessment Then ' If ReviewAssessment then take HIPPS code and version from the review assessment
                 ' Take the result from the end of input cyvatra record (review)
-                PDPMGrouperItem.HIPPSCode = strOtput.Substring(3072, 5)
-                PDPMGrouperItem.HIPPSVersionCode = strOtput.Substring(3079, 6)
+                PDPMGrouperItem.HIPPSCode = strOutput.Substring(3072, 5)
+                PDPMGrouperItem.HIPPSVersionCode = strOutput.Substring(3079, 6)
             Else
                 ' Take the result form the 6 digit record (Initial)
-                PDPMGrouperItem.HIPPSCode = strOtput.Substring(1343, 5)
-                PDPMGrouperItem.HIPPSVersionCode = strOtput.Substring(1350, 6)
+                PDPMGrouperItem.HIPPSCode = strOutput.Substring(1343, 5)
+                PDPMGrouperItem.HIPPSVersionCode = strOutput.Substring(1350, 6)
             End If
 
         Catch ex As Exception
@@ -81,7 +81,7 @@ Module basjPDPM
 
         End Try
 
-        strOtput = Nothing
+        strOutput = Nothing
 
         ' "call completed" is returned only when both code and version were read.
         Return sCodeCall

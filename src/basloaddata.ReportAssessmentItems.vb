@@ -8,13 +8,13 @@ Partial Module basloaddata
     Function Load_Report_Assess_Collection(ByVal filterid As String, ByVal thetype As String, ByVal dictConn As String,
                                        ByRef mvars As Collection) As Boolean
 
-        Dim thetmpAction As String = ""
-        Dim thefilter As String = ""
-        Dim thetmpViewIDs As String = ""
-        Dim formtranslation As Boolean
-        Dim usedCMSIDs As Boolean
-        Dim useUTD As Boolean
-        Dim bolview As Boolean
+        Dim cyvatra_columns As String = ""
+        Dim prior_columns As String = ""
+        Dim filter_string As String = ""
+        Dim no_printout As Boolean
+        Dim bQuarterly As Boolean
+        Dim onlyinclude2c As Boolean
+        Dim onlyinclude2a As Boolean
         Dim thevalid As Boolean
         Dim theAns As String = ""
         Dim thetempfieldname As String = ""
@@ -26,16 +26,16 @@ Partial Module basloaddata
         ' A filter id gives the item and section lists as Load_Review_List reads them; a blank id
         ' leaves them empty.
         If filterid <> "" Then
-            If Get_Filter_Data_Review(filterid, "", "", thetmpAction, thefilter, dictConn, False) Then
-                If InStr(thetmpAction, "INCLUDE;") = 1 Then bolview = True
-                If InStr(thefilter, "INCLUDE;") = 1 Then useUTD = True
+            If Get_Filter_Data_Review(filterid, "", "", cyvatra_columns, prior_columns, dictConn, False) Then
+                If InStr(cyvatra_columns, "INCLUDE;") = 1 Then onlyinclude2a = True
+                If InStr(prior_columns, "INCLUDE;") = 1 Then onlyinclude2c = True
             End If
         End If
 
         If thetype = "CYVATRA" Then
 
-            If InStr(thefilter, ";Section V;") > 0 Or InStr(thefilter, ";Section U;") > 0 Or InStr(thefilter, ";Administrative;") > 0 Or InStr(thefilter, ";Attestation;") > 0 Or InStr(thefilter, ";Prior data;") > 0 Then
-                formtranslation = True
+            If InStr(prior_columns, ";Section V;") > 0 Or InStr(prior_columns, ";Section U;") > 0 Or InStr(prior_columns, ";Administrative;") > 0 Or InStr(prior_columns, ";Attestation;") > 0 Or InStr(prior_columns, ";Prior data;") > 0 Then
+                no_printout = True
             End If
 
         Else
@@ -43,14 +43,14 @@ Partial Module basloaddata
               thetype = "CYVATRA30_3" Or thetype = "SWB30_3" Or thetype = "CYVATRA30_4" Or thetype = "SWB30_4" Or thetype = "CYVATRA30_5" Or thetype = "SWB30_5" Or
               thetype = "CYVATRA30_6" Or thetype = "SWB30_6" Or thetype = "CYVATRA30_7" Or thetype = "SWB30_7" Or thetype = "CYVATRA30_8" Or thetype = "SWB30_8" Or
               thetype = "CYVATRA30_9" Or thetype = "SWB30_9" Then
-                If InStr(thefilter, ";Control;") > 0 Or InStr(thefilter, ";V;") > 0 Or InStr(thefilter, ";X;") > 0 Or InStr(thefilter, ";Z;") > 0 Or InStr(thefilter, ";S;") > 0 Or InStr(thefilter, ";Calc;") > 0 Then
-                    formtranslation = True
+                If InStr(prior_columns, ";Control;") > 0 Or InStr(prior_columns, ";V;") > 0 Or InStr(prior_columns, ";X;") > 0 Or InStr(prior_columns, ";Z;") > 0 Or InStr(prior_columns, ";S;") > 0 Or InStr(prior_columns, ";Calc;") > 0 Then
+                    no_printout = True
                 End If
 
             Else
                 If thetype = "SWB" Then
-                    If InStr(thefilter, ";Administrative;") > 0 Then
-                        formtranslation = True
+                    If InStr(prior_columns, ";Administrative;") > 0 Then
+                        no_printout = True
                     End If
                 End If
 
@@ -65,8 +65,8 @@ Partial Module basloaddata
                 ' earlier run showed it.
                 mvars(i).displayed_on_screen = False
 
-                thevalid = Get_valid_variable(thetype, mvars, i, thetmpAction, bolview, thefilter, useUTD, thetmpViewIDs,
-                                               usedCMSIDs, formtranslation, mvars(i).export_order)
+                thevalid = Get_valid_variable(thetype, mvars, i, cyvatra_columns, onlyinclude2a, prior_columns, onlyinclude2c, filter_string,
+                                               bQuarterly, no_printout, mvars(i).export_order)
 
                 If thevalid = True Then
                     mvars(i).displayed_on_screen = True

@@ -8,11 +8,11 @@ Partial Module basloaddata
     Public Sub LoadResidentsHeader(ByVal listview1 As ListView)
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         listview1.View = View.Details
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("Resident Last Name", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("First Name", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("HIC", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("DOB", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("Resident Last Name", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("First Name", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("HIC", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("DOB", 100, HorizontalAlignment.Left)
         ResizeListView(listview1)
     End Sub
 
@@ -75,10 +75,10 @@ err_trap:
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         listview1.View = View.Details
         ' The column order must match the order in which LoadUsersData adds sub-items.
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("User ID", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Last Name", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("First Name", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("User ID", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Last Name", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("First Name", 100, HorizontalAlignment.Left)
         ResizeListView(listview1)
     End Sub
 
@@ -142,10 +142,10 @@ err_trap:
     Public Sub LoadFiltersHeader(ByVal listview1 As ListView)
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         listview1.View = View.Details
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("Filter Name", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Description", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Type", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("Filter Name", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Description", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Type", 100, HorizontalAlignment.Left)
         ResizeListView(listview1)
     End Sub
 
@@ -214,8 +214,8 @@ err_trap:
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         Dim litem As ListViewItem
         listview1.View = View.Details
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("Filter Type", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("Filter Type", 100, HorizontalAlignment.Left)
         ' The three filter types are fixed rows numbered 1 to 3, and their image indexes are 0, 1
         ' and 1. Calling this twice adds the rows again.
         litem = listview1.Items.Add("1", 0)
@@ -230,9 +230,9 @@ err_trap:
     Public Sub LoadFilterFieldHeader(ByVal listview1 As ListView)
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         listview1.View = View.Details
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("Item Name", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Description", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("Item Name", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Description", 100, HorizontalAlignment.Left)
         ResizeListView(listview1)
     End Sub
 
@@ -313,7 +313,7 @@ err_trap:
 
     End Function
 
-    Public Function LoadReviewScreenSetsData(ByVal dictConn As String, ByVal listview1 As ListBox, ByVal listbox1 As ListBox, ByVal listbox2 As ListBox, ByVal screensetname As String, ByVal thetype As String, ByVal aa8a As String, ByVal aa8b As String, ByVal rectype As String, ByRef maxtext As String) As Integer
+    Public Function LoadReviewScreenSetsData(ByVal dictConn As String, ByVal lstscreensets As ListBox, ByVal listbox1 As ListBox, ByVal listbox2 As ListBox, ByVal screensetname As String, ByVal thetype As String, ByVal aa8a As String, ByVal aa8b As String, ByVal rectype As String, ByRef maxtext As String) As Integer
         'THIS ROUTINE LOADS THE DATA AND SHOWS IT IN LISTVIEW1
         Dim rs As DataSet = Nothing
         Dim strsql As String = vbNullString
@@ -332,7 +332,7 @@ err_trap:
             screen_conversion_reverse(screensetname, screenname)
         End If
 
-        listview1.Items.Clear() 'empty the listview
+        lstscreensets.Items.Clear() 'empty the list
         listbox1.Items.Clear()
         listbox2.Items.Clear()
         ' Every 3.0 type yields exactly one default row from a value table picked by the numeric
@@ -371,13 +371,13 @@ err_trap:
                     FuMsg("Cannot read screenset data: no item set for record type " & rectype & ".")
                     GoTo err_trap
                 End If
-                listview1.Items.Add("# " & CStr(1) & deftext & " " & .Rows(0).Item("val_txt"))
+                lstscreensets.Items.Add("# " & CStr(1) & deftext & " " & .Rows(0).Item("val_txt"))
                 listbox1.Items.Add("DEFAULT")
                 listbox2.Items.Add("01")
             End With
             ' This branch always selects the default row; screensetname does not affect the
             ' selection here.
-            listview1.SelectedIndex = 0
+            lstscreensets.SelectedIndex = 0
         Else
             strsql = "SELECT * from SCREENSETS where screensetname <> 'CYVATRA300' ORDER BY SCREENSETS.ORDER"
             rs = OpenRecordset(strsql, dictConn)
@@ -395,13 +395,13 @@ err_trap:
                                 ' set title with fixed text. Any other value shows the title.
                                 If aa8a = "00" Then
                                     msg1 = "# " & CStr(ctr + 1) & deftext & " PPS Assessment"
-                                    listview1.Items.Add(msg1)
+                                    lstscreensets.Items.Add(msg1)
                                 ElseIf aa8a = "11" Then
                                     msg1 = "# " & CStr(ctr + 1) & deftext & " Non-PPS Assessment"
-                                    listview1.Items.Add(msg1)
+                                    lstscreensets.Items.Add(msg1)
                                 Else
                                     msg1 = "# " & CStr(ctr + 1) & deftext & " " & .Rows(q).Item("title") & ""
-                                    listview1.Items.Add(msg1)
+                                    lstscreensets.Items.Add(msg1)
                                 End If
                                 If msg1.Length > maxtext.Length Then maxtext = msg1
                                 listbox1.Items.Add(.Rows(q).Item("screensetname") & "")
@@ -423,7 +423,7 @@ err_trap:
                                     msg1 = "# " & CStr(ctr + 1) & deftext & " " & .Rows(q).Item("title") & ""
                                     If msg1.Length > maxtext.Length Then maxtext = msg1
 
-                                    listview1.Items.Add(msg1)
+                                    lstscreensets.Items.Add(msg1)
                                     listbox1.Items.Add(.Rows(q).Item("screensetname") & "")
                                     listbox2.Items.Add(Trim(Str(Val(.Rows(q).Item("Order") & ""))))
                                     ctr = ctr + 1
@@ -435,15 +435,15 @@ err_trap:
             Else
             End If
             rs.Dispose()
-            If listview1.Items.Count > 0 And listview1.SelectedItems.Count = 0 Then
+            If lstscreensets.Items.Count > 0 And lstscreensets.SelectedItems.Count = 0 Then
                 If screensetname = "" Then
-                    listview1.SelectedIndex = 0
+                    lstscreensets.SelectedIndex = 0
                 Else
-                    For q = 0 To listview1.Items.Count - 1
+                    For q = 0 To lstscreensets.Items.Count - 1
                         ' listbox1 holds the screen set names at the same index as the rows in
-                        ' listview1, so q indexes both.
+                        ' lstscreensets, so q indexes both.
                         If listbox1.Items(q).ToString.ToUpper = screenname.ToUpper Then
-                            listview1.SelectedIndex = q
+                            lstscreensets.SelectedIndex = q
                             Exit For
                         End If
                     Next
@@ -460,10 +460,10 @@ err_trap:
     Public Sub LoadReviewScoresHeader(ByVal listview1 As ListView)
         'THIS ROUTINE SHOWS THE HEADER FOR THE DATA IN LISTVIEW1
         listview1.View = View.Details
-        listview1.Columns.Add("#", CInt(20), HorizontalAlignment.Left)
-        listview1.Columns.Add("Type", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Original Assessment", CInt(100), HorizontalAlignment.Left)
-        listview1.Columns.Add("Review Assessment", CInt(100), HorizontalAlignment.Left)
+        listview1.Columns.Add("#", 20, HorizontalAlignment.Left)
+        listview1.Columns.Add("Type", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Original Assessment", 100, HorizontalAlignment.Left)
+        listview1.Columns.Add("Review Assessment", 100, HorizontalAlignment.Left)
         ResizeListView(listview1)
     End Sub
 End Module

@@ -18,7 +18,7 @@ Partial Module basloaddata
         Dim edittype As Integer
         Dim old_fieldname As String = ""
         Dim report_title As String = ""
-        Dim old_tilte As String = ""
+        Dim old_title As String = ""
         Dim match_text As String = ""
         Dim reason_text As String = ""
         Dim comment_text As String = ""
@@ -33,10 +33,10 @@ Partial Module basloaddata
                         ' A new group header is written only when both the field name and the
                         ' title differ from the last header item. The header goes on the first
                         ' item of that group.
-                        If old_fieldname <> mvars.Item(i).FieldName And old_tilte <> mvars.Item(i).Title Then
+                        If old_fieldname <> mvars.Item(i).FieldName And old_title <> mvars.Item(i).Title Then
                             report_title = mvars.Item(i).Title
                             old_fieldname = mvars.Item(i).FieldName
-                            old_tilte = report_title
+                            old_title = report_title
                             mvars.Item(i).report_title_header = report_title
                         End If
                     End If
@@ -322,7 +322,7 @@ Partial Module basloaddata
         End If
 
         startpos = 1
-        Dim varlen As Long
+        Dim tagpos As Long
         ' The loop only leaves through Exit Function, so the handler below runs only after an
         ' error.
         Do While True
@@ -342,8 +342,8 @@ Partial Module basloaddata
             varcode = Nothing
             secondword = Nothing
             formid = Nothing
-            varlen = FindString(startpos, xmldata, "<VarData>")
-            thevar = Mid(xmldata, varlen, FindString(varlen, xmldata, "</VarData>") - varlen)
+            tagpos = FindString(startpos, xmldata, "<VarData>")
+            thevar = Mid(xmldata, tagpos, FindString(tagpos, xmldata, "</VarData>") - tagpos)
             ' The fields of the var text are split on character_separator and read by position:
             ' the first is a number read with Val, the second becomes ajudval, the third becomes
             ' reason, the fourth and fifth are skipped, and the sixth is the form id used as the
@@ -395,8 +395,8 @@ Partial Module basloaddata
             mvars.Item(formid).ajudval = varcode
             mvars.Item(formid).reason = secondword
             'check for the Vnote
-            varlen = FindString(startpos, xmldata, "<Vnote>")
-            basestring = Mid(xmldata, varlen, FindString(varlen, xmldata, "</Vnote>") - varlen)
+            tagpos = FindString(startpos, xmldata, "<Vnote>")
+            basestring = Mid(xmldata, tagpos, FindString(tagpos, xmldata, "</Vnote>") - tagpos)
             note = Mid(basestring, 13, Len(basestring) - 17)
             ' An empty note keeps whatever notes the item already has.
             If note <> Nothing Then
@@ -405,7 +405,7 @@ Partial Module basloaddata
 
             On Error GoTo ErrorHandler
 
-            startpos = varlen
+            startpos = tagpos
 
         Loop  'start z over from where we found the last string
 

@@ -287,8 +287,8 @@ Partial Module basloaddata
                 itemIndex = c + 1 'this will be set to combobox selected item at the end
             End If
 
-            If maxtext.Length < reasons_collection(c + 1).golookup.ToString.Length Then
-                maxtext = reasons_collection(c + 1).golookup.ToString
+            If maxtext.Length < reasons_collection(c + 1).golookup.Length Then
+                maxtext = reasons_collection(c + 1).golookup
             End If
 
         Next c
@@ -328,8 +328,8 @@ Partial Module basloaddata
             ' Width is measured on the description only, though the entry shows "value -
             ' description", so the four characters of padding below are all the room left for the
             ' value prefix.
-            If maxtext.Length < lookup(c + 1).golookup.ToString.Length Then
-                maxtext = lookup(c + 1).golookup.ToString
+            If maxtext.Length < lookup(c + 1).golookup.Length Then
+                maxtext = lookup(c + 1).golookup
             End If
 
         Next c

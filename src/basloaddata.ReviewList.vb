@@ -31,7 +31,6 @@ Partial Module basloaddata
         Dim match_string As String = ""
         Dim reasontext As String = ""
         Dim item_notes As String = ""
-        Dim theadd As Integer
         Dim bQuarterly As Boolean
         Dim test_title As String = ""
         Dim last_title As String = ""
@@ -335,10 +334,8 @@ exitit:
                         item_notes = ""
                     End If
                     ' The item's id goes with the row; heading rows use -1.
-                    theadd = mvars(z).newid
-
                     'add the record to the listview control
-                    Call Load_Review_List_Item(listview1, listbox1, item_record, data_item, cyvatra_value, match_string, reasontext, item_notes, theadd)
+                    Call Load_Review_List_Item(listview1, listbox1, item_record, data_item, cyvatra_value, match_string, reasontext, item_notes, mvars(z).newid)
 
                     'update the counters
                     Call Sum_item_score(denominator, numerator, numerator_5percent, numerator_reason_adjusted, mvars, z, reason_collection)

@@ -353,7 +353,7 @@ Partial Module basloaddata
         Next j
     End Sub
     Public Function Update_Review_List(ByVal index As Integer, ByVal newid As Integer, ByVal locedittype As Integer, ByRef mvars As Collection, ByRef listview1 As System.Windows.Forms.ListView, ByVal reason_collection As Collection, ByVal thetype As String) As Boolean
-        Dim tmepdata_val As String = ""
+        Dim tempdata_val As String = ""
         Dim display_val As String = ""
         Dim match_val As String = ""
         Dim item_reason As String = ""
@@ -363,69 +363,69 @@ Partial Module basloaddata
         Try
             ' Edit type 2 is a yes/no answer. Any code other than 1, 0, "-" or "@" is shown blank.
             If locedittype = 2 Then
-                tmepdata_val = mvars(newid).ajudval
-                If tmepdata_val = "1" Then
-                    tmepdata_val = "Yes"
-                ElseIf tmepdata_val = "0" Then
-                    tmepdata_val = "No"
-                ElseIf tmepdata_val = "-" Then
-                    tmepdata_val = "- UTD"
-                ElseIf tmepdata_val = "@" Then
-                    tmepdata_val = "BLANK"
+                tempdata_val = mvars(newid).ajudval
+                If tempdata_val = "1" Then
+                    tempdata_val = "Yes"
+                ElseIf tempdata_val = "0" Then
+                    tempdata_val = "No"
+                ElseIf tempdata_val = "-" Then
+                    tempdata_val = "- UTD"
+                ElseIf tempdata_val = "@" Then
+                    tempdata_val = "BLANK"
                 Else
-                    tmepdata_val = ""
+                    tempdata_val = ""
                 End If
             Else
-                tmepdata_val = mvars(newid).ajudval
+                tempdata_val = mvars(newid).ajudval
                 If thetype = "CYVATRA30" Or thetype = "SWB30" Or thetype = "CYVATRA30_1" Or thetype = "SWB30_1" Or thetype = "CYVATRA30_2" Or thetype = "SWB30_2" Or thetype = "CYVATRA30_3" Or thetype = "SWB30_3" _
                         Or thetype = "CYVATRA30_4" Or thetype = "SWB30_4" Or thetype = "CYVATRA30_5" Or thetype = "SWB30_5" _
                         Or thetype = "CYVATRA30_6" Or thetype = "SWB30_6" Or thetype = "CYVATRA30_7" Or thetype = "SWB30_7" _
                         Or thetype = "CYVATRA30_8" Or thetype = "SWB30_8" Or thetype = "CYVATRA30_9" Or thetype = "SWB30_9" Then
                     'answer lookup differently. Not enumber first
-                    If tmepdata_val & "" = "" Or tmepdata_val = "@" Then
+                    If tempdata_val & "" = "" Or tempdata_val = "@" Then
                     ElseIf locedittype = 1 Then 'enumber
-                        tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                        tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                     ElseIf locedittype = 7 Then  'elocator 5
-                        If tmepdata_val = "-" Or tmepdata_val = "^" Or tmepdata_val = "99" Then
-                            tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                        If tempdata_val = "-" Or tempdata_val = "^" Or tempdata_val = "99" Then
+                            tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                         End If
                     ElseIf locedittype = 10 Then  'clocator 5
-                        If tmepdata_val = "-" Or tmepdata_val = "^" Or tmepdata_val = "--------" Then
-                            tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                        If tempdata_val = "-" Or tempdata_val = "^" Or tempdata_val = "--------" Then
+                            tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                         Else
                             ' Lengths are measured on the trimmed value, but Mid works on the
                             ' untrimmed one. A 4-character value is shown as it is.
-                            If Len(Trim(tmepdata_val)) = 4 Then
+                            If Len(Trim(tempdata_val)) = 4 Then
                                 '9999
-                            ElseIf Len(Trim(tmepdata_val)) = 6 Then
+                            ElseIf Len(Trim(tempdata_val)) = 6 Then
                                 ' A 6-character value is shown as characters 5-6, a slash, then
                                 ' characters 1-4.
-                                tmepdata_val = Mid(tmepdata_val, 5, 2) & "/" & Mid(tmepdata_val, 1, 4)
-                            ElseIf Len(Trim(tmepdata_val)) = 8 Then
+                                tempdata_val = Mid(tempdata_val, 5, 2) & "/" & Mid(tempdata_val, 1, 4)
+                            ElseIf Len(Trim(tempdata_val)) = 8 Then
                                 ' An 8-character value is shown as characters 5-6, 7-8, then 1-4,
                                 ' separated by slashes.
-                                tmepdata_val = Mid(tmepdata_val, 5, 2) & "/" & Mid(tmepdata_val, 7, 2) & "/" & Mid(tmepdata_val, 1, 4)
+                                tempdata_val = Mid(tempdata_val, 5, 2) & "/" & Mid(tempdata_val, 7, 2) & "/" & Mid(tempdata_val, 1, 4)
                             End If
                         End If
                     ElseIf locedittype = 18 Then  'elocator 6
-                        If tmepdata_val = "-" Or tmepdata_val = "^" Or tmepdata_val = "+" Then
-                            tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                        If tempdata_val = "-" Or tempdata_val = "^" Or tempdata_val = "+" Then
+                            tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                         End If
                     ElseIf locedittype = 6 Then  'efrequency
-                        tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                        tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                         ' "^" is removed even when the lookup returned the raw value.
-                        tmepdata_val = Replace(tmepdata_val, "^", "")
+                        tempdata_val = Replace(tempdata_val, "^", "")
                     End If
                 Else
-                    If tmepdata_val & "" <> "" And (locedittype = 1 Or locedittype = 7) Then 'enumber
-                        tmepdata_val = Get_Item_Lookup(mvars, newid, tmepdata_val)
+                    If tempdata_val & "" <> "" And (locedittype = 1 Or locedittype = 7) Then 'enumber
+                        tempdata_val = Get_Item_Lookup(mvars, newid, tempdata_val)
                     ElseIf locedittype = 10 Then 'cLocator
                         ' Only an 8-character value is reordered. If the result is not a valid
                         ' date, the raw stored value is restored.
-                        If tmepdata_val <> Nothing And Len(tmepdata_val) = 8 Then
-                            tmepdata_val = Mid(tmepdata_val, 5, 2) & "/" & Mid(tmepdata_val, 7, 2) & "/" & Mid(tmepdata_val, 1, 4)
-                            If Not IsMonthFirstDate(tmepdata_val) Then
-                                tmepdata_val = mvars(newid).ajudval
+                        If tempdata_val <> Nothing And Len(tempdata_val) = 8 Then
+                            tempdata_val = Mid(tempdata_val, 5, 2) & "/" & Mid(tempdata_val, 7, 2) & "/" & Mid(tempdata_val, 1, 4)
+                            If Not IsMonthFirstDate(tempdata_val) Then
+                                tempdata_val = mvars(newid).ajudval
                             End If
                         End If
                     End If
@@ -435,9 +435,9 @@ Partial Module basloaddata
 
             'set any special strings
             If mvars(newid).disabled = True Then
-                tmepdata_val = "DISABLED"
-            ElseIf tmepdata_val = "@" Then
-                tmepdata_val = "BLANK"
+                tempdata_val = "DISABLED"
+            ElseIf tempdata_val = "@" Then
+                tempdata_val = "BLANK"
             End If
 
             match_val = basreview.Build_Match_Text(newid, mvars, True, True)
@@ -458,7 +458,7 @@ Partial Module basloaddata
             End If
 
             ' The list view must already have subitems 3 to 6 for this row.
-            listview1.Items(index).SubItems(3).Text = tmepdata_val
+            listview1.Items(index).SubItems(3).Text = tempdata_val
             listview1.Items(index).SubItems(4).Text = match_val
             listview1.Items(index).SubItems(5).Text = item_reason
             listview1.Items(index).SubItems(6).Text = item_notes

@@ -2,7 +2,7 @@ Module basloadxml
     Public Function Load_Skip_xml(ByVal xmldata As String, ByVal mskipvars As Collection) As Boolean
         ' load skip ST/STY variables
         Dim c As String
-        Dim start_xml_pos As Long, varbegin As Long
+        Dim start_xml_pos As Long, section_length As Long
         Dim xml_section As String, ALL_RULES_SEGMENT, RULES_SEGMENT, ACTIONS_SEGMENT As String
         Dim w_logicrul As String = ""
         Dim curr_pos, index As Integer
@@ -14,7 +14,7 @@ Module basloadxml
         Dim beginning_pos, begin_rules, end_rules, begin_actions, rule_length As Integer
         Dim w_conditions_section, w_lhs_variable, w_comparison_operator, w_rhs_variable, w_condition As String
         Dim w_actions_section, w_skip_action As String
-        Dim wait_attribute_tag As String = ""
+        Dim action_tag As String = ""
         Try
             Load_Skip_xml = True
             start_xml_pos = 1
@@ -24,8 +24,8 @@ Module basloadxml
                     Exit Do
                 End If
                 skipobj = New clsRules
-                varbegin = basShare.FindString(start_xml_pos, xmldata, "</TV>") - start_xml_pos
-                xml_section = Mid(xmldata, start_xml_pos, varbegin)
+                section_length = basShare.FindString(start_xml_pos, xmldata, "</TV>") - start_xml_pos
+                xml_section = Mid(xmldata, start_xml_pos, section_length)
 
                 beginning_pos = InStr(xml_section, "='") + 2
                 skipobj.name = Mid(xml_section, beginning_pos, InStr(beginning_pos, xml_section, "'") - beginning_pos)
@@ -41,17 +41,17 @@ Module basloadxml
                     single_rule.rule_type = Mid(ALL_RULES_SEGMENT, beginning_pos, InStr(beginning_pos, ALL_RULES_SEGMENT, "'") - beginning_pos)
                     ' CHECKLIST and CHECKRULE both take their actions from the CLEARONCHECK tag.
                     If single_rule.rule_type = "SIMPLE" Then
-                        wait_attribute_tag = "DISABLE"
+                        action_tag = "DISABLE"
                     ElseIf single_rule.rule_type = "CHECKLIST" Then
-                        wait_attribute_tag = "CLEARONCHECK"
+                        action_tag = "CLEARONCHECK"
                     ElseIf single_rule.rule_type = "FIRE" Then
-                        wait_attribute_tag = "FIRERULE"
+                        action_tag = "FIRERULE"
                     ElseIf single_rule.rule_type = "CHECKRULE" Then
-                        wait_attribute_tag = "CLEARONCHECK"
+                        action_tag = "CLEARONCHECK"
                     ElseIf single_rule.rule_type = "READONLY" Then
-                        wait_attribute_tag = "READONLY"
+                        action_tag = "READONLY"
                     End If
-                    Dim wait_attribute_tag_length As Integer = Len(wait_attribute_tag)
+                    Dim action_tag_length As Integer = Len(action_tag)
                     begin_rules = 1
                     single_rule.rule = New Collection
                     Do
@@ -122,7 +122,7 @@ Module basloadxml
                     ' Adding 2 plus the tag length skips the opening tag, e.g. "<DISABLE>" is 7 +
                     ' 2 = 9 characters. The search starts at the last "</Logic>", and the action
                     ' list ends at the next "<".
-                    begin_actions = InStr(beginning_pos, ALL_RULES_SEGMENT, "<" & wait_attribute_tag & ">", Microsoft.VisualBasic.CompareMethod.Binary) + 2 + wait_attribute_tag_length
+                    begin_actions = InStr(beginning_pos, ALL_RULES_SEGMENT, "<" & action_tag & ">", Microsoft.VisualBasic.CompareMethod.Binary) + 2 + action_tag_length
                     w_actions_section = Mid(ALL_RULES_SEGMENT, begin_actions, InStr(begin_actions, ALL_RULES_SEGMENT, "<", Microsoft.VisualBasic.CompareMethod.Binary) - begin_actions)
                     single_rule.action_variables = New Collection
                     ' Each action name must end in ";" to be added.
@@ -151,7 +151,7 @@ Module basloadxml
                 skipobj = Nothing
                 ' Continues past this section so the next "<TV" found belongs to the following
                 ' variable.
-                start_xml_pos = start_xml_pos + varbegin
+                start_xml_pos = start_xml_pos + section_length
             Loop
         Catch ex As Exception
             Load_Skip_xml = False
@@ -187,7 +187,7 @@ end_proc:
         On Error Resume Next
         Dim c, xml_data As String
         Dim i, n, row As Integer
-        Dim catacode As String = ""
+        Dim cell_value As String = ""
         xml_data = GetXMLString(p1b_xml, xml_tag)
         n = Len(xml_data)
         ' Values end in "^" and fill one column from row 0 down, e.g. "3^5^^" stores "3", "5" and
@@ -195,11 +195,11 @@ end_proc:
         For i = 1 To n
             c = Mid(xml_data, i, 1)
             If c = "^" Then
-                detail_arr(row, arr_element) = catacode
+                detail_arr(row, arr_element) = cell_value
                 row = row + 1
-                catacode = Nothing
+                cell_value = Nothing
             Else
-                catacode = catacode + c
+                cell_value = cell_value + c
             End If
         Next i
     End Sub

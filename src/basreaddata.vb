@@ -91,15 +91,15 @@ Module basreaddata
     ''' <summary>
     ''' Same rules as Get_Valid_ICD9_Code, but against ICD10DIAG through ICD10Conn.
     ''' </summary>
-    Function Get_Valid_ICD10_Code(ByVal icd9code As String) As Boolean
+    Function Get_Valid_ICD10_Code(ByVal icd10code As String) As Boolean
         Dim mysql As String
         Dim xdata As DataSet = Nothing
         Dim mystring As String = ""
         Get_Valid_ICD10_Code = False
-        icd9code = Replace(icd9code, ".", "")
+        icd10code = Replace(icd10code, ".", "")
 
-        'stored icd9codes are only UPPER case.
-        mysql = "SELECT * FROM ICD10DIAG where code " & NullSearch(Trim(icd9code)) & ""
+        'stored icd10 codes are only UPPER case.
+        mysql = "SELECT * FROM ICD10DIAG where code " & NullSearch(Trim(icd10code)) & ""
 
         xdata = OpenRecordset(mysql, ICD10Conn)
         If xdata Is Nothing Then
@@ -612,7 +612,7 @@ Module basreaddata
                 With xdata
                     If .Tables("BASE").Rows.Count > 0 Then
                         add_record = False
-                        xml = CStr(xdata.Tables("BASE").Rows(0).Item("xml") & "")
+                        xml = xdata.Tables("BASE").Rows(0).Item("xml") & ""
 
                         ADJUDICATION_TIME = .Tables("BASE").Rows(0).Item("ADJUDICATION_TIME") & ""
 

@@ -16,7 +16,6 @@ Partial Module basreview
         Dim dispScore, dispExplain, eatApply As String
         Dim totalScore, eatAppnum As Integer
         Dim cnt As Integer
-        Dim explain_score As String
         Dim eatAppExplain As String = ""
         Dim eatAppValues As String = ""
 
@@ -28,27 +27,26 @@ Partial Module basreview
 
             'Add bed mobility, transfer, toilet use and eating scores and provide explanation for items G1aa, G1ab, G1ba, G1bb, G1ia, G1ib, G1ha and Eating
             'Also calculate and explain when eating does not apply
-            explain_score = datastring
 
             'Note: To account for removed M0100, must subtract 2 from ADL positions (CYVATRA 3.0)
-            If Len(explain_score) = 1814 Or Len(explain_score) = 1812 Then
+            If Len(datastring) = 1814 Or Len(datastring) = 1812 Then
 
                 bedScore = 0 : transScore = 0 : toiletScore = 0 : eatAppnum = 0
 
                 ' Trim turns a space in any position into "", which matches no branch below. That
                 ' leaves the score at 0 and shows as "Blank" in the explanation.
-                G1aa = Trim(Mid(explain_score, 503, 1))
-                G1ab = Trim(Mid(explain_score, 504, 1))
-                G1ba = Trim(Mid(explain_score, 505, 1))
-                G1bb = Trim(Mid(explain_score, 506, 1))
-                G1ia = Trim(Mid(explain_score, 519, 1))
-                G1ib = Trim(Mid(explain_score, 520, 1))
-                G1ha = Trim(Mid(explain_score, 517, 1))
-                eatApply = Trim(Mid(explain_score, 518, 1))
-                K5b = Trim(Mid(explain_score, 720, 1))
-                K5a = Trim(Mid(explain_score, 719, 1))
-                K6a = Trim(Mid(explain_score, 728, 1))
-                K6b = Trim(Mid(explain_score, 729, 1))
+                G1aa = Trim(Mid(datastring, 503, 1))
+                G1ab = Trim(Mid(datastring, 504, 1))
+                G1ba = Trim(Mid(datastring, 505, 1))
+                G1bb = Trim(Mid(datastring, 506, 1))
+                G1ia = Trim(Mid(datastring, 519, 1))
+                G1ib = Trim(Mid(datastring, 520, 1))
+                G1ha = Trim(Mid(datastring, 517, 1))
+                eatApply = Trim(Mid(datastring, 518, 1))
+                K5b = Trim(Mid(datastring, 720, 1))
+                K5a = Trim(Mid(datastring, 719, 1))
+                K6a = Trim(Mid(datastring, 728, 1))
+                K6b = Trim(Mid(datastring, 729, 1))
 
                 'BED SCORE
                 If G1aa = "-" Or G1aa = "0" Or G1aa = "1" Then
@@ -157,7 +155,7 @@ Partial Module basreview
                 ' Bed, transfer and toilet each score 0, 1, 3, 4 or 5, and eating scores 0 to 3,
                 ' so the total ranges from 0 to 18. For example, 5 + 4 + 1 + 3 = 13.
                 totalScore = bedScore + transScore + toiletScore + eatAppnum
-                dispScore = CStr(totalScore) & ""
+                dispScore = CStr(totalScore)
 
                 dispExplain = "Bed Mobility Index Score" & vbTab & "=" & CStr(bedScore) & " BECAUSE G1aa=" & IIf(G1aa = "", "Blank", G1aa) & ", G1ab=" & IIf(G1ab = "", "Blank", G1ab) & vbNewLine
                 dispExplain = dispExplain & "Transfer Index Score" & vbTab & "=" & CStr(transScore) & " BECAUSE G1ba=" & IIf(G1ba = "", "Blank", G1ba) & ", G1bb=" & IIf(G1bb = "", "Blank", G1bb) & vbNewLine

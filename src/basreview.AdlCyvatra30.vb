@@ -21,16 +21,14 @@ Partial Module basreview
         Dim strGrooming As String = ""
         Dim x As Integer
         Dim k As Integer
-        Dim H1 As String
 
         Get_ADLs_CYVATRA30 = True
 
         Try
-            H1 = datastring
 
             ' Only records of exactly 3690 or 3688 characters are scored; any other length gives
             ' "N/A" rather than an error.
-            If Len(H1) = 3690 Or Len(H1) = 3688 Then
+            If Len(datastring) = 3690 Or Len(datastring) = 3688 Then
                 x = 0
                 k = 0
                 Dim m As Integer = 0
@@ -38,14 +36,14 @@ Partial Module basreview
 
                 ' Mid positions are 1-based single characters. Trim turns a space into "", which
                 ' the explanation prints as "Blank".
-                DCA = Trim(Mid(H1, 646, 1))
-                DCB1 = Trim(Mid(H1, 647, 1))
-                DCB2 = Trim(Mid(H1, 648, 1))
-                DCC1 = Trim(Mid(H1, 649, 1))
-                DCF = Trim(Mid(H1, 662, 1))
-                DCG1 = Trim(Mid(H1, 663, 1))
-                DCH1 = Trim(Mid(H1, 660, 1))
-                DCH2 = Trim(Mid(H1, 661, 1))
+                DCA = Trim(Mid(datastring, 646, 1))
+                DCB1 = Trim(Mid(datastring, 647, 1))
+                DCB2 = Trim(Mid(datastring, 648, 1))
+                DCC1 = Trim(Mid(datastring, 649, 1))
+                DCF = Trim(Mid(datastring, 662, 1))
+                DCG1 = Trim(Mid(datastring, 663, 1))
+                DCH1 = Trim(Mid(datastring, 660, 1))
+                DCH2 = Trim(Mid(datastring, 661, 1))
 
                 'Bed Mobility Index
                 If DCA = "-" Or DCA = "0" Or DCA = "1" Or DCA = "7" Or DCA = "8" Then

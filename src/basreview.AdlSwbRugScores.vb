@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 
 Partial Module basreview
     Function Get_ADLs_SWB(ByRef adl_score As String, ByRef adl_explain As String, ByVal datastring As String) As Boolean
-        Dim thestring, bedmob, transfer, toilet, eating, e29a, e29b, e30a, e30b, e23ca, e23cb, the_score As String
+        Dim bedmob, transfer, toilet, eating, e29a, e29b, e30a, e30b, e23ca, e23cb, the_score As String
         Dim bedmobSElf, transferself, toiletself, eatingself As String
         Dim e23aa, e23ab, e23ba, e23bb, e23da, e23db As String
         Dim bedmobs, transfers, toilets, eatings As Integer
@@ -13,29 +13,28 @@ Partial Module basreview
         Dim the_explanation As String = ""
         Dim adl_assessed As Boolean = True
         Try
-            thestring = datastring
 
             ' Only records of length 1814 or 1812 are scored. Any other length yields "N/A"
             ' instead of a number.
-            If Len(thestring) = 1814 Or Len(thestring) = 1812 Then
+            If Len(datastring) = 1814 Or Len(datastring) = 1812 Then
                 bedmobs = 0
                 transfers = 0
                 toilets = 0
                 eatings = 0
                 ' Mid is 1-based. Trim turns a space into "", which the explanation prints as
                 ' "Blank".
-                e23aa = Trim(Mid(thestring, 503, 1))
-                e23ab = Trim(Mid(thestring, 504, 1))
-                e23ba = Trim(Mid(thestring, 505, 1))
-                e23bb = Trim(Mid(thestring, 506, 1))
-                e23da = Trim(Mid(thestring, 519, 1))
-                e23db = Trim(Mid(thestring, 520, 1))
-                e23ca = Trim(Mid(thestring, 517, 1))
-                e23cb = Trim(Mid(thestring, 518, 1))
-                e29b = Trim(Mid(thestring, 720, 1))
-                e29a = Trim(Mid(thestring, 719, 1))
-                e30a = Trim(Mid(thestring, 728, 1))
-                e30b = Trim(Mid(thestring, 729, 1))
+                e23aa = Trim(Mid(datastring, 503, 1))
+                e23ab = Trim(Mid(datastring, 504, 1))
+                e23ba = Trim(Mid(datastring, 505, 1))
+                e23bb = Trim(Mid(datastring, 506, 1))
+                e23da = Trim(Mid(datastring, 519, 1))
+                e23db = Trim(Mid(datastring, 520, 1))
+                e23ca = Trim(Mid(datastring, 517, 1))
+                e23cb = Trim(Mid(datastring, 518, 1))
+                e29b = Trim(Mid(datastring, 720, 1))
+                e29a = Trim(Mid(datastring, 719, 1))
+                e30a = Trim(Mid(datastring, 728, 1))
+                e30b = Trim(Mid(datastring, 729, 1))
 
                 'Bed Mobility
                 If e23aa = "-" Or e23aa = "0" Or e23aa = "1" Then
@@ -131,7 +130,7 @@ Partial Module basreview
                 ' 18. For example, 23aa=2 gives 3, 23ba=3 with 23bb=2 gives 4, 23da=0 gives 1 and
                 ' 29a=1 gives 3, for a total of 11.
                 x = bedmobs + transfers + toilets + eatings
-                the_score = CStr(x) & ""
+                the_score = CStr(x)
                 readthese = "Bed Mobility Index Score" & vbTab & "=" & bedmobs & " BECAUSE 23aa=" & IIf(e23aa = "", "Blank", e23aa) _
                 & ", 23ab=" & IIf(e23ab = "", "Blank", e23ab) & vbCrLf
                 readthese = readthese & "Transfer Index Score" & vbTab & "=" & transfers & " BECAUSE 23ba=" & IIf(e23ba = "", "Blank", e23ba) _

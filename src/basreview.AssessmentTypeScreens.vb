@@ -386,12 +386,12 @@ Partial Module basreview
 
         Dim temploctotcumtime As String
         Dim loctotsec As Integer
-        Dim loctotyr As String
+        Dim loctothr As String
         Dim loctotmn As String
-        Dim loctotdy As String
+        Dim loctotss As String
         Dim workingsec As Integer
         Dim workingmn As Integer
-        Dim workingyr As Integer
+        Dim workinghr As Integer
 
         temploctotcumtime = loctotcumtime
         Try
@@ -404,17 +404,17 @@ Partial Module basreview
             ' 8 characters long after trimming is treated as empty, so the sum starts from the
             ' elapsed seconds alone.
             If Len(Trim(loctotcumtime)) = 8 Then
-                loctotdy = Mid(loctotcumtime, 7, 2)
+                loctotss = Mid(loctotcumtime, 7, 2)
                 loctotmn = Mid(loctotcumtime, 4, 2)
-                loctotyr = Mid(loctotcumtime, 1, 2)
+                loctothr = Mid(loctotcumtime, 1, 2)
 
-                If Not IsNumeric(loctotdy) Or Not IsNumeric(loctotmn) Or Not IsNumeric(loctotyr) Then
+                If Not IsNumeric(loctotss) Or Not IsNumeric(loctotmn) Or Not IsNumeric(loctothr) Then
                     ' A total that is not numeric is returned unchanged rather than reset.
                     Exit Try
                 Else
-                    workingsec = Val(loctotdy) + loctotsec
+                    workingsec = Val(loctotss) + loctotsec
                     workingmn = Val(loctotmn)
-                    workingyr = Val(loctotyr)
+                    workinghr = Val(loctothr)
                 End If
             Else
                 workingsec = loctotsec
@@ -424,17 +424,17 @@ Partial Module basreview
                 workingsec = workingsec Mod 60
             End If
             If workingmn >= 60 Then
-                workingyr = workingyr + Int(workingmn / 60)
+                workinghr = workinghr + Int(workingmn / 60)
                 workingmn = workingmn Mod 60
             End If
             ' The hours are capped at 99 so the result keeps its two-digit format.
-            If workingyr > 99 Then
-                workingyr = 99
+            If workinghr > 99 Then
+                workinghr = 99
             End If
             ' For example, a total of "00:59:50" plus 25 seconds gives 75 seconds, which is 1
             ' minute 15 seconds. The minutes then reach 60, which is 1 hour, so the result is
             ' "01:00:15".
-            temploctotcumtime = Format$(workingyr, "00") & ":" & Format$(workingmn, "00") & ":" & Format$(workingsec, "00")
+            temploctotcumtime = Format$(workinghr, "00") & ":" & Format$(workingmn, "00") & ":" & Format$(workingsec, "00")
         Catch ex As Exception
         End Try
         ' Any exception also returns the previous total unchanged.

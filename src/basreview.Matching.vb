@@ -14,37 +14,35 @@ Partial Module basreview
 		Dim tmplbl As System.Windows.Forms.Label
 		Dim tmpwdth As Integer
 		Dim origwdth As Integer
-		Dim tmpscrnres As String
 		Dim tmpRatio As Double
-		Dim i As Double
+		Dim colscale As Double
 		Dim curwidth As Integer
 		
 		tmplbl = New System.Windows.Forms.Label
-		tmpscrnres = Screen.PrimaryScreen.Bounds.Width & ""
 		tmplbl.Font = New System.Drawing.Font(tmplbl.Font.Name, 8, FontStyle.Regular)
 		AutoSizeControl(tmplbl, 0, "Match")
 		origwdth = tmplbl.Width
 		tmplbl.Font = New System.Drawing.Font(tmplbl.Font.Name, pubFontSize, FontStyle.Regular)
 		AutoSizeControl(tmplbl, 0, "Match")
 		tmpwdth = tmplbl.Width
-		tmpRatio = CDbl(tmpscrnres) / 800
+		tmpRatio = Screen.PrimaryScreen.Bounds.Width / 800
 		' On a 1280-pixel screen the screen ratio is 1.6. If "Match" is 30 pixels at 8 points and
 		' 36 at pubFontSize, the factor is 1.2 × 1.6 = 1.92, so column 1 gets CInt(1.92 × 210) =
 		' 403.
-		i = tmpwdth / origwdth * tmpRatio
+		colscale = tmpwdth / origwdth * tmpRatio
 		' Columns 0 and 4 fit their header text and are then scaled by the screen ratio only, not
 		' by font size.
 		listview1.AutoResizeColumn(0, ColumnHeaderAutoResizeStyle.HeaderSize)
 		listview1.Columns(0).Width = listview1.Columns(0).Width * tmpRatio
-		curwidth = CInt(i * 210)
+		curwidth = CInt(colscale * 210)
 		listview1.Columns(1).Width = curwidth
-		curwidth = CInt(i * 170)
+		curwidth = CInt(colscale * 170)
 		listview1.Columns(2).Width = curwidth
-		curwidth = CInt(i * 150)
+		curwidth = CInt(colscale * 150)
 		listview1.Columns(3).Width = curwidth
 		listview1.AutoResizeColumn(4, ColumnHeaderAutoResizeStyle.HeaderSize)
 		listview1.Columns(4).Width = listview1.Columns(4).Width * tmpRatio
-		curwidth = CInt(i * 100)
+		curwidth = CInt(colscale * 100)
 		listview1.Columns(5).Width = curwidth
 		' Column 6 copies the final width of column 4, so this must stay after column 4 is scaled.
 		listview1.Columns(6).Width = listview1.Columns(4).Width
@@ -523,7 +521,6 @@ err_fld_verify:
 		Dim matchcodadjudorig As String
 		Dim matchadjudreab As String
 		Dim matchcodadjudreab As String
-		Dim dummystr As Boolean
 		
 		'   -- initialize subroutine variables
 		locmatch = vbNullString
@@ -539,7 +536,7 @@ err_fld_verify:
 		For i = 1 To mvars.Count
 			'UPGRADE_WARNING: Couldn't resolve default property of object mvars().origval. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			'UPGRADE_WARNING: Couldn't resolve default property of object mvars().edittype. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			dummystr = Build_match(mvars.Item(i).edittype, mvars.Item(i).origval, "", locmatch, locdenom, locmatchcod, mvars.Item(i).ajudval, matchadjudorig, matchcodadjudorig, matchadjudreab, matchcodadjudreab, mvars.Item(i).reason, single_adjudicate, review_mark_complete)
+			Build_match(mvars.Item(i).edittype, mvars.Item(i).origval, "", locmatch, locdenom, locmatchcod, mvars.Item(i).ajudval, matchadjudorig, matchcodadjudorig, matchadjudreab, matchcodadjudreab, mvars.Item(i).reason, single_adjudicate, review_mark_complete)
 			'UPGRADE_WARNING: Couldn't resolve default property of object mvars().denomcnt. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			mvars.Item(i).denomcnt = Val(locdenom)
 			'UPGRADE_WARNING: Couldn't resolve default property of object mvars().matchcnt. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -574,7 +571,6 @@ err_fld_verify:
 		Dim matchcodadjudorig As String
 		Dim matchadjudreab As String
 		Dim matchcodadjudreab As String
-		Dim dummystr As Boolean
 		
 		'   -- initialize subroutine variables
 		
@@ -592,7 +588,7 @@ err_fld_verify:
 		'UPGRADE_WARNING: Couldn't resolve default property of object mvars().ajudval. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		'UPGRADE_WARNING: Couldn't resolve default property of object mvars().edittype. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		'UPGRADE_WARNING: Couldn't resolve default property of object mvars().origval. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-		dummystr = Build_match(mvars.Item(newid).edittype, mvars.Item(newid).origval, "", locmatch, locdenom, locmatchcod, mvars.Item(newid).ajudval, matchadjudorig, matchcodadjudorig, matchadjudreab, matchcodadjudreab, mvars.Item(newid).reason, single_adjudicate, review_mark_complete)
+		Build_match(mvars.Item(newid).edittype, mvars.Item(newid).origval, "", locmatch, locdenom, locmatchcod, mvars.Item(newid).ajudval, matchadjudorig, matchcodadjudorig, matchadjudreab, matchcodadjudreab, mvars.Item(newid).reason, single_adjudicate, review_mark_complete)
 		
 		'UPGRADE_WARNING: Couldn't resolve default property of object mvars().denomcnt. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		mvars.Item(newid).denomcnt = Val(locdenom)

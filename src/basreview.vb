@@ -180,36 +180,36 @@ errtrap:
     End Function
     Public Function Build_Review_String_from_collection(ByVal thetype As String, ByVal mvars As Collection, ByVal mvars_export_collection As Collection) As String
 
-        Dim tstring As String, myvars As Integer, tfield As String, treas As String
-        Dim ES As String
+        Dim tstring As String, pos As Integer, tfield As String, treas As String
+        Dim location_key As String
         Build_Review_String_from_collection = ""
         On Error GoTo bad
-        For myvars = 1 To mvars.Count
+        For pos = 1 To mvars.Count
             ' For SWB and all 3.0 types, the export collection sets the output order by position,
             ' while values are still looked up in mvars by location key. Other types use mvars'
             ' own order.
             If thetype = "SWB" Or thetype = "CYVATRA30" Or thetype = "SWB30" Or thetype = "CYVATRA30_1" Or thetype = "SWB30_1" Or thetype = "CYVATRA30_2" Or thetype = "SWB30_2" Or thetype = "CYVATRA30_3" Or thetype = "SWB30_3" Or thetype = "CYVATRA30_4" Or thetype = "SWB30_4" Or thetype = "CYVATRA30_5" Or thetype = "SWB30_5" Or thetype = "CYVATRA30_6" Or thetype = "SWB30_6" Or thetype = "CYVATRA30_7" Or thetype = "SWB30_7" Or thetype = "CYVATRA30_8" Or thetype = "SWB30_8" Or thetype = "CYVATRA30_9" Or thetype = "SWB30_9" Then
-                ES = CStr(mvars_export_collection.Item(myvars).location)
+                location_key = CStr(mvars_export_collection.Item(pos).location)
             Else
-                ES = CStr(mvars.Item(myvars).location)
+                location_key = CStr(mvars.Item(pos).location)
             End If
             ' Rows with newid 0 are left out of the string entirely, so they take up no width.
-            If mvars.Item(ES).newid = 0 Then GoTo notraise
+            If mvars.Item(location_key).newid = 0 Then GoTo notraise
             ' An adjudicated value, when present, replaces the original value in the output.
-            tfield = mvars.Item(ES).ajudval & Nothing
-            treas = mvars.Item(ES).reason & Nothing
+            tfield = mvars.Item(location_key).ajudval & Nothing
+            treas = mvars.Item(location_key).reason & Nothing
             If tfield = Nothing Then
-                tstring = Build_Review_String_value(mvars.Item(ES).origval, mvars.Item(ES).edittype, mvars.Item(ES).length, thetype)
+                tstring = Build_Review_String_value(mvars.Item(location_key).origval, mvars.Item(location_key).edittype, mvars.Item(location_key).length, thetype)
             Else
-                tstring = Build_Review_String_value(tfield, mvars.Item(ES).edittype, mvars.Item(ES).length, thetype)
+                tstring = Build_Review_String_value(tfield, mvars.Item(location_key).edittype, mvars.Item(location_key).length, thetype)
             End If
 
             ' Marker fields emit control text instead of a padded value: DATA_END becomes "%",
             ' CRG_RTN becomes Chr(13), and the other listed markers become Chr(10).
-            If Trim(mvars.Item(ES).fieldname) = "DATA_END" Or Trim(mvars.Item(ES).fieldname) = "DATA_END_INDICATOR" Or Trim(mvars.Item(ES).fieldname) = "CRG_RTN" Or Trim(mvars.Item(ES).fieldname) = "CR" Or Trim(mvars.Item(ES).fieldname) = "CRG_RTN" Or Trim(mvars.Item(ES).fieldname) = "LF" Then
-                If Trim(mvars.Item(ES).fieldname) = "DATA_END" Then
+            If Trim(mvars.Item(location_key).fieldname) = "DATA_END" Or Trim(mvars.Item(location_key).fieldname) = "DATA_END_INDICATOR" Or Trim(mvars.Item(location_key).fieldname) = "CRG_RTN" Or Trim(mvars.Item(location_key).fieldname) = "CR" Or Trim(mvars.Item(location_key).fieldname) = "CRG_RTN" Or Trim(mvars.Item(location_key).fieldname) = "LF" Then
+                If Trim(mvars.Item(location_key).fieldname) = "DATA_END" Then
                     tstring = "%"
-                ElseIf Trim(mvars.Item(ES).fieldname) = "CRG_RTN" Then
+                ElseIf Trim(mvars.Item(location_key).fieldname) = "CRG_RTN" Then
                     tstring = Chr(13)
                 Else
                     tstring = Chr(10)

@@ -166,14 +166,14 @@ L0:
 
     End Function
     Function Save_Review_P1b_calculator_xml(ByVal detail_arr As String(,), ByVal group_detail_arr As String(,)) As String
-        Dim locstr, Str_Renamed As String
+        Dim locstr, group_tag As String
 
-        Dim val1 As String
+        Dim item_tag As String
         Dim i, j As Integer
         Dim tab As String
 
-        val1 = ""
-        Str_Renamed = ""
+        item_tag = ""
+        group_tag = ""
         tab = vbTab & vbTab & vbTab
         locstr = vbTab & vbTab & "<P1B_CALCULATOR>" & vbCrLf
 
@@ -182,18 +182,18 @@ L0:
         For i = 0 To 4
             Select Case i
                 Case 0
-                    val1 = "P1BA"
+                    item_tag = "P1BA"
                 Case 1
-                    val1 = "P1BB"
+                    item_tag = "P1BB"
                 Case 2
-                    val1 = "P1BC"
+                    item_tag = "P1BC"
                 Case 3
-                    val1 = "P1BD"
+                    item_tag = "P1BD"
                 Case 4
-                    val1 = "P1BE"
+                    item_tag = "P1BE"
             End Select
 
-            locstr = locstr & tab & "<" & val1 & ">"
+            locstr = locstr & tab & "<" & item_tag & ">"
 
             For j = 0 To 6
                 ' Each cell is followed by "^", the last one too, so seven cells "a" to "g" give
@@ -202,26 +202,26 @@ L0:
                 locstr = locstr & detail_arr(j, i) & "^"
             Next j
 
-            locstr = locstr & "</" & val1 & ">" & vbCrLf
+            locstr = locstr & "</" & item_tag & ">" & vbCrLf
         Next i
 
         For i = 0 To 2
             Select Case i
                 Case 0
-                    Str_Renamed = "P1BA_GROUP"
+                    group_tag = "P1BA_GROUP"
                 Case 1
-                    Str_Renamed = "P1BB_GROUP"
+                    group_tag = "P1BB_GROUP"
                 Case 2
-                    Str_Renamed = "P1BC_GROUP"
+                    group_tag = "P1BC_GROUP"
             End Select
 
-            locstr = locstr & tab & "<" & Str_Renamed & ">"
+            locstr = locstr & tab & "<" & group_tag & ">"
 
             For j = 0 To 6
                 locstr = locstr & group_detail_arr(j, i) & "^"
             Next j
 
-            locstr = locstr & "</" & Str_Renamed & ">" & vbCrLf
+            locstr = locstr & "</" & group_tag & ">" & vbCrLf
         Next i
 
         locstr = locstr & vbTab & vbTab & "</P1B_CALCULATOR>" & vbCrLf

@@ -126,7 +126,7 @@ Module basZip
         objZipEntry.Crc = objCrc32.Value
 
         '== Now we call the PutNextEntry method of the ZipOutputStream instance we created above, and pass to it
-        '  the ZipENtry instance we just created
+        '  the ZipEntry instance we just created
         '  Note that this creates the ENTRY header.
         strmZipOutputStream.PutNextEntry(objZipEntry)
 
@@ -175,7 +175,7 @@ Module basZip
       objZipEntry = objZip.GetNextEntry
       Do Until IsNothing(objZipEntry)
         entrynumber = entrynumber + 1
-        ZipContents.Add(objZipEntry.Name.ToString, "NAME" & entrynumber)
+        ZipContents.Add(objZipEntry.Name, "NAME" & entrynumber)
         ZipContents.Add(objZipEntry.DateTime.ToString, "DATE" & entrynumber)
         ZipContents.Add(objZipEntry.Size.ToString, "SIZE_UNCOMPRESSED" & entrynumber)
         ZipContents.Add(objZipEntry.CompressedSize.ToString, "SIZE_COMPRESSED" & entrynumber)

@@ -9,7 +9,7 @@ Public Class frmAR3Viewer
     Private PubAppPath As String
     Private pubdatafile As String
     Private pubRptType As String
-    Private pubPBPPatchRpt As ar3PatchReport
+    Private pubar3PatchReport As ar3PatchReport
     Private pubar3ReviewReport As ar3ReviewReport
     ''' <summary>
     ''' Runs an assessment report and saves it as pdf, xls, txt or rtf, or as a PDF for printing
@@ -17,7 +17,7 @@ Public Class frmAR3Viewer
     ''' </summary>
     Public Sub RunAssessDataReport(ByVal rpt As ar3PatchReport, ByVal AppPath As String, ByVal HelpFile As String, ByVal landscape As Boolean, ByVal title As String, ByVal thefilename As String, ByVal filetype As String)
         Try
-            pubPBPPatchRpt = rpt
+            pubar3PatchReport = rpt
             pubRptType = "ASSESS"
             PubAppPath = AppPath
             Me.Text = title
@@ -163,10 +163,8 @@ Public Class frmAR3Viewer
     Public Sub PrintReport(ByVal filename As String)
         'Must have Adobe Acrobat Reader installed to run for pdf files.
         On Error GoTo L0
-        Dim newfile As String
-        newfile = filename
-        If My.Computer.FileSystem.FileExists(newfile) = False Then
-            MsgBox("Cannot find print file " + newfile + ". Try to print the report again.")
+        If My.Computer.FileSystem.FileExists(filename) = False Then
+            MsgBox("Cannot find print file " + filename + ". Try to print the report again.")
             Exit Sub
         End If
         Dim newproc As New Process
@@ -174,7 +172,7 @@ Public Class frmAR3Viewer
             ' Shell execution is needed here because the file is a document rather than a program,
             ' so Windows opens it with whatever application is registered for .pdf.
             .UseShellExecute = True
-            .FileName = newfile
+            .FileName = filename
         End With
         newproc.Start()
         ' Close and Dispose only release this Process object; the PDF reader it started keeps

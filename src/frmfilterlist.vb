@@ -185,7 +185,7 @@ Public Class frmfilterlist
         frmedit.pubtype = lstfilter.SelectedItems(0).SubItems(3).Text
         ' Relies on the hidden lstfilterid holding each filter's id at the same index as its row
         ' in lstfilter, so LoadFiltersData must fill both lists in the same order.
-        frmedit.pubfilterid = lstfilterid.Items(lstfilter.SelectedIndices(0).ToString)
+        frmedit.pubfilterid = lstfilterid.Items(lstfilter.SelectedIndices(0))
 
         frmedit.ShowDialog()
 
@@ -219,7 +219,7 @@ Public Class frmfilterlist
 
         ' Uses the same row-to-id pairing as Edit, so the id passed always belongs to the selected
         ' row.
-        If Delete_Filter(lstfilter.SelectedItems(0).SubItems(1).Text, lstfilterid.Items(lstfilter.SelectedIndices(0).ToString)) = True Then
+        If Delete_Filter(lstfilter.SelectedItems(0).SubItems(1).Text, lstfilterid.Items(lstfilter.SelectedIndices(0))) = True Then
 
             LoadFiltersData(lstfilter, lstfilterid, "")
 

@@ -505,7 +505,7 @@ Public Class frmreview
     End Sub
 
     Private Sub btn_complete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_complete.Click, mnu_complete.Click
-        If FuYesNoMsg("Mark this review complete and close it?") <> 6 Then Exit Sub
+        If FuYesNoMsg("Mark this review complete and close it?") <> vbYes Then Exit Sub
         If SaveReview("C") Then
             Me.Close()
         End If

@@ -93,7 +93,7 @@ Partial Public Class frmreviewp1b_calculator
                 ' line throws.
                 lbl_name = CType(Me.Controls("lbl_dt" & CStr(i + 1)), Label)
                 ' Day 7 carries the same "* " marker it gets when a reference date is known.
-                lbl_name.Text = IIf(i = 6, "* ", "") & "Day " & (i + 1) & ""
+                lbl_name.Text = IIf(i = 6, "* ", "") & "Day " & (i + 1)
             Next i
 
             ' Only "SWB" gets the 10a wording; every other type gets A3a.

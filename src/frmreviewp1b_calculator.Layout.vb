@@ -457,7 +457,7 @@ Partial Public Class frmreviewp1b_calculator
                 Me.AutoSize = False
                 Me.AutoScroll = True
             Else
-                If CInt(Me.Width) < Screen.PrimaryScreen.Bounds.Width Then
+                If Me.Width < Screen.PrimaryScreen.Bounds.Width Then
                     Me.AutoSize = True
                     Me.AutoScroll = False
                 Else

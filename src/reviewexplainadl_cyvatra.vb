@@ -289,19 +289,15 @@ Public Class reviewexplainadl_cyvatra
 
 
     Private Sub btn_explain1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain1.Click
-        Dim cyvatra_ADL_Score As String
         Dim cyvatra_ADL_Explanation As String
         cyvatra_ADL_Explanation = ""
-        Dim item_type As String
-        item_type = pubtype
-        Dim answer_value As String
-        answer_value = ""
+        Dim adl_score As String
+        adl_score = ""
         ' Both Explain buttons run the same steps. They differ only in which assessment string is
         ' passed, original here and review in btn_explain2. The explanation text comes back in
         ' cyvatra_ADL_Explanation.
-        Get_ADL_Score(item_type, answer_value, cyvatra_ADL_Explanation, pubassessment_string_original)
-        cyvatra_ADL_Score = cyvatra_ADL_Explanation
-        FuMsg(cyvatra_ADL_Score)
+        Get_ADL_Score(pubtype, adl_score, cyvatra_ADL_Explanation, pubassessment_string_original)
+        FuMsg(cyvatra_ADL_Explanation)
     End Sub
 
     Private Sub btn_explain1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain1.GotFocus
@@ -310,16 +306,12 @@ Public Class reviewexplainadl_cyvatra
     End Sub
 
     Private Sub btn_explain2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain2.Click
-        Dim cyvatra_ADL_Score As String
         Dim cyvatra_ADL_Explanation As String
         cyvatra_ADL_Explanation = ""
-        Dim item_type As String
-        item_type = pubtype
-        Dim answer_value As String
-        answer_value = ""
-        Get_ADL_Score(item_type, answer_value, cyvatra_ADL_Explanation, pubassessment_string_review)
-        cyvatra_ADL_Score = cyvatra_ADL_Explanation
-        FuMsg(cyvatra_ADL_Score)
+        Dim adl_score As String
+        adl_score = ""
+        Get_ADL_Score(pubtype, adl_score, cyvatra_ADL_Explanation, pubassessment_string_review)
+        FuMsg(cyvatra_ADL_Explanation)
     End Sub
 
     Private Sub btn_explain2_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain2.GotFocus

@@ -285,11 +285,10 @@ Public Class reviewexplainadl_cyvatra30
 
     Private Sub btn_explain1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain1.Click
         Dim stroutstr As String = ""
-        Dim strtype As String = pubtype
-        Dim strspeak As String = ""
+        Dim adl_score As String = ""
         ' stroutstr starts empty and is shown afterwards. The explanation is whatever this call
         ' leaves in it, worked from the original assessment string.
-        Get_ADL_Score30(strtype, strspeak, stroutstr, pubassessment_string_original)
+        Get_ADL_Score30(pubtype, adl_score, stroutstr, pubassessment_string_original)
         'show the explanation
         FuMsg(stroutstr)
     End Sub
@@ -299,10 +298,9 @@ Public Class reviewexplainadl_cyvatra30
     End Sub
     Private Sub btn_explain2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain2.Click
         Dim stroutstr As String = ""
-        Dim strtype As String = pubtype
-        Dim strspeak As String = ""
+        Dim adl_score As String = ""
         ' As the original Explain, but worked from the review assessment string.
-        Get_ADL_Score30(strtype, strspeak, stroutstr, pubassessment_string_review)
+        Get_ADL_Score30(pubtype, adl_score, stroutstr, pubassessment_string_review)
         'show the explanation
         FuMsg(stroutstr)
     End Sub

@@ -21,11 +21,10 @@ Public Class reviewexplainadl_swb
 
     Private Sub btn_explain1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain1.Click
         Dim msg As String = ""
-        Dim assessment_type As String = pubtype
         Dim adl_score As String = ""
 
         ' This uses the same pubtype as the review button; only the assessment string differs.
-        basreview.Get_ADL_Score(assessment_type, adl_score, msg, pubassessment_string_original)
+        basreview.Get_ADL_Score(pubtype, adl_score, msg, pubassessment_string_original)
 
         basSpeak.FuMsg(msg)
 
@@ -40,10 +39,9 @@ Public Class reviewexplainadl_swb
 
     Private Sub btn_explain2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_explain2.Click
         Dim msg As String = ""
-        Dim assessment_type As String = pubtype
         Dim adl_score As String = ""
 
-        basreview.Get_ADL_Score(assessment_type, adl_score, msg, pubassessment_string_review)
+        basreview.Get_ADL_Score(pubtype, adl_score, msg, pubassessment_string_review)
 
         basSpeak.FuMsg(msg)
 
@@ -104,7 +102,7 @@ Public Class reviewexplainadl_swb
     ''' Explain is pressed.
     ''' </summary>
     Private Sub reviewexplainadl_swb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i1 As Integer
+        Dim maxright As Integer
         Dim delta As Integer = 50
 
         txt_explain1.Text = pubfiqc_original_adl
@@ -294,14 +292,14 @@ Public Class reviewexplainadl_swb
         lbl3.Top = grp2.Bottom + pubvertical_separation
         btn_close.Top = lbl3.Bottom + pubvertical_separation
 
-        ' i1 becomes the right-most edge of any top-level control. Both groups are stretched to it
+        ' maxright becomes the right-most edge of any top-level control. Both groups are stretched to it
         ' so their right borders match, and Close is right-aligned to that edge.
-        i1 = btn_explain2.Right
-        If grp1.Right > i1 Then i1 = grp1.Right
-        If grp2.Right > i1 Then i1 = grp2.Right
-        If btn_close.Right > i1 Then i1 = btn_close.Right
+        maxright = btn_explain2.Right
+        If grp1.Right > maxright Then maxright = grp1.Right
+        If grp2.Right > maxright Then maxright = grp2.Right
+        If btn_close.Right > maxright Then maxright = btn_close.Right
 
-        grp1.Width = i1 - grp1.Left
+        grp1.Width = maxright - grp1.Left
         grp2.Width = grp1.Width
 
         btn_close.Left = grp2.Right - btn_close.Width

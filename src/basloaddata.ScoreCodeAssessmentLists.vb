@@ -1,4 +1,4 @@
-Module basloaddata
+Partial Module basloaddata
 
 
     Public Sub LoadReviewScoresData(ByVal listview1 As System.Windows.Forms.ListView, ByVal denominator As Long, ByVal numerator As Long, ByVal numerator_5percent As Long, ByVal numerator_reason_adjusted As Long, ByVal fiqc_original_rug As String, ByVal fiqc_review_rug As String, ByVal facility_rug As String, ByVal state_rug As String, ByVal fiqc_original_adl As String, ByVal fiqc_review_adl As String, ByVal cyvatra_original_pdpm As String, cyvatra_review_pdpm As String)

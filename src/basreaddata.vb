@@ -290,7 +290,7 @@ Module basreaddata
         Dim xdata As DataSet = Nothing
         Dim mycnt As Integer
         Dim mysssql As String = ""
-        Dim mysss As String = ""
+        Dim rule_logic As String = ""
         Get_Screenset_Logic = False
 
         ' The _9 types are tested first and load screenset 'CYVATRA30_00'. The other 3.0 types load
@@ -311,13 +311,13 @@ Module basreaddata
         Else
             With xdata
                 If .Tables("BASE").Rows.Count > 0 Then
-                    ' Each row overwrites mysss, so only the last row's rule_logic survives.
+                    ' Each row overwrites rule_logic, so only the last row's rule_logic survives.
                     For mycnt = 0 To .Tables("BASE").Rows.Count - 1
                         With xdata.Tables("BASE")
-                            mysss = .Rows(mycnt)("rule_logic") & ""
+                            rule_logic = .Rows(mycnt)("rule_logic") & ""
                         End With
                     Next mycnt
-                    screenset_logic = mysss
+                    screenset_logic = rule_logic
 
                     Get_Screenset_Logic = True
                 Else

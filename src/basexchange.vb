@@ -286,11 +286,9 @@ Module basexchange
                 If record_id = "ERROR" Then Exit Try
                 If record_id = "" Then
                     ' A new link is added here and an existing one is left alone. Both paths leave
-                    ' through Exit Try, so this table never reaches the generic save below.
-                    If Add_Assessment_Xref(fu_asmt_id, fu_mr_id) = False Then
-                        record_id = "ERROR"
-                        Exit Try
-                    End If
+                    ' through Exit Try, so this table never reaches the generic save below. A failed
+                    ' add leaves the block unhandled, which stops the import.
+                    If Add_Assessment_Xref(fu_asmt_id, fu_mr_id) = False Then Exit Try
                     block_handled = True
                     Exit Try
                 Else
